@@ -1,0 +1,37 @@
+Imports System.Web.UI.MobileControls
+
+''' <summary>
+''' Mobile page holding only a form. Page_Load is empty and the class makes no service calls, so the
+''' page shows only its markup.
+''' </summary>
+Public Class StopProcess
+    Inherits System.Web.UI.MobileControls.MobilePage
+
+    Protected WithEvents Form1 As System.Web.UI.MobileControls.Form
+
+#Region " Web Form Designer Generated Code "
+
+    'This call is required by the Web Form Designer.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+
+    End Sub
+
+    'NOTE: The following procedure is required by the Web Form Designer
+    'It can be modified using the Web Form Designer.  
+    'Do not modify it using the code editor.
+    Private Sub Page_Init(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Init
+        'CODEGEN: This method call is required by the Web Form Designer
+        'Do not modify it using the code editor.
+        InitializeComponent()
+    End Sub
+
+#End Region
+
+  
+Private Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    'Put user code to initialize the page here
+
+End Sub
+
+
+End Class

@@ -1,0 +1,41 @@
+Imports System.Web.UI.MobileControls
+
+''' <summary>
+''' Holds a text box, a command and two labels. No control events are handled in this class, so
+''' pressing the command only posts the page back.
+''' </summary>
+Public Class ViewProcess
+    Inherits System.Web.UI.MobileControls.MobilePage
+
+    Protected WithEvents Label1 As System.Web.UI.MobileControls.Label
+    Protected WithEvents TextBox1 As System.Web.UI.MobileControls.TextBox
+    Protected WithEvents Command1 As System.Web.UI.MobileControls.Command
+    Protected WithEvents Form1 As System.Web.UI.MobileControls.Form
+
+    Protected WithEvents Label2 As System.Web.UI.MobileControls.Label
+
+#Region " Web Form Designer Generated Code "
+
+    'This call is required by the Web Form Designer.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+
+    End Sub
+
+    'NOTE: The following procedure is required by the Web Form Designer
+    'It can be modified using the Web Form Designer.  
+    'Do not modify it using the code editor.
+    Private Sub Page_Init(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Init
+        'CODEGEN: This method call is required by the Web Form Designer
+        'Do not modify it using the code editor.
+        InitializeComponent()
+    End Sub
+
+#End Region
+
+ 
+Private Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    'Put user code to initialize the page here
+
+End Sub
+
+End Class

@@ -1,0 +1,62 @@
+Public Class Form1
+
+    Private rRoulette As Roulette
+    Private MyThread As Threading.Thread
+
+    Public Sub New()
+        MyBase.New()
+
+        '이 호출은 Windows Form 디자이너에 필요합니다.
+        InitializeComponent()
+
+    End Sub
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        rRoulette.SetLabel(lblRoulette)
+
+    End Sub
+
+    Private Sub btnStartStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStartStop.Click
+
+        ' Static keeps the total across clicks for the life of the form; it is never reset.
+        Static nTotal As Integer          '현재 상금 금액을 누적한다.
+
+        ' Each click moves one step: unstarted starts, suspended resumes, running suspends and
+        ' pays out; other states do nothing.
+        Select Case MyThread.ThreadState
+            Case Threading.ThreadState.Unstarted
+                MyThread.Start()
+                sender.text = "정지"
+            Case Threading.ThreadState.Suspended
+                MyThread.Resume()
+                sender.text = "정지"
+            Case Threading.ThreadState.Running
+                MyThread.Suspend()
+                sender.text = "누르세요"
+                ' If the label still shows its startup text, no case matches and the total stays
+                ' unchanged.
+                Select Case lblRoulette.Text
+                    Case "하트"
+                        nTotal += 100
+                    Case "별"
+                        nTotal += 200
+                    Case "레몬"
+                        nTotal += 300
+                    Case "자몽"
+                        nTotal += 400
+                End Select
+                MessageBox.Show("현재의 당첨금액은 " & nTotal & "입니다.")
+        End Select
+
+    End Sub
+
+    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+
+        If MyThread.ThreadState = Threading.ThreadState.Suspended Then  '일시 정지 상태에서
+            MyThread.Abort()                           '스레드를 강제로 종료한다.
+        End If
+
+    End Sub
+
+End Class

@@ -1,0 +1,36 @@
+Class Roulette
+    Private lblLabel As Label
+
+    Public Sub SetLabel(ByVal lblTemp As Label)
+
+        lblLabel = lblTemp
+
+    End Sub
+
+    Public Sub Run()
+        Dim i As Integer
+
+        ' i runs 1, 2, 3, 4, 0 and repeats, so the first symbol shown is 별; at 4 no case matches
+        ' and the previous symbol stays shown.
+        Do
+            If i < 4 Then
+                i += 1
+            Else
+                i = 0
+            End If
+
+            Select Case i
+                Case 0
+                    lblLabel.Text = "하트"
+                Case 1
+                    lblLabel.Text = "별"
+                Case 2
+                    lblLabel.Text = "레몬"
+                Case 3
+                    lblLabel.Text = "자몽"
+            End Select
+        Loop
+
+    End Sub
+
+End Class

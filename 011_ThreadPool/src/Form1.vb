@@ -1,0 +1,31 @@
+Option Strict Off
+Option Explicit On 
+
+Imports System.Threading
+
+Public Class Form1
+	Inherits System.Windows.Forms.Form
+
+	Public Sub New()
+		InitializeComponent()
+	End Sub
+
+	Public Shared Sub Main()
+		System.Windows.Forms.Application.Run(New Form1)
+	End Sub
+
+	Private Sub btnStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStart.Click
+		Dim Thread1 As New WaitCallback(AddressOf msg)
+
+		' Pool threads may run these jobs in any order, so the three boxes can appear in any
+		' sequence.
+		System.Threading.ThreadPool.QueueUserWorkItem(Thread1, "첫번째 스레드")
+		System.Threading.ThreadPool.QueueUserWorkItem(Thread1, "두번째 스레드")
+		System.Threading.ThreadPool.QueueUserWorkItem(Thread1, "세번째 스레드")
+	End Sub
+
+	Private Sub msg(ByVal state As Object)
+		' Runs on a pool thread with no owner, so the box doesn't block the form.
+		MessageBox.Show(CStr(state))
+	End Sub
+End Class
