@@ -3,6 +3,10 @@ namespace ListBoxCheckedListBoxComboBox {
 		 public  static void Main() {
 			System.Windows.Forms.Application.Run(new ListBoxCheckedListBoxComboBox.Form1());
 		}
+		private System.ComponentModel.IContainer components;
+		private System.Windows.Forms.ListBox _ListBox1;
+		private System.Windows.Forms.ComboBox _ComboBox1;
+		private System.Windows.Forms.CheckedListBox _CheckedListBox1;
 		internal virtual  System.Windows.Forms.ListBox ListBox1 {
 			get {
 				return _ListBox1;

@@ -8,6 +8,9 @@ namespace TrackBarAndTextBox {
     public static void Main() {
       Application.Run( new Form1() );
     }
+    private System.ComponentModel.IContainer components;
+    private TextBox _TextBox1;
+    private TrackBar _TrackBar1;
     internal virtual TextBox TextBox1 {
       [MethodImpl( MethodImplOptions.Synchronized )]
       set {

@@ -1,0 +1,36 @@
+Imports System.Collections.Generic
+Imports System.Reflection
+
+' Closes the message boxes that a form shows while a test drives it, on any thread, and keeps
+' their texts in the order they came.
+Module MessageBoxes
+
+    Public Function Shown(ByVal action As Action, Optional ByVal expected As Integer = 0) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim seen As New List(Of Form)
+        Dim timer As New Timer With {.Interval = 20}
+        AddHandler timer.Tick, Sub() Collect(texts, seen)
+        timer.Start()
+        action()
+        Dim deadline As Date = Now.AddSeconds(10)
+        Do
+            Application.DoEvents()
+            Collect(texts, seen)
+            Threading.Thread.Sleep(20)
+        Loop While texts.Count < expected AndAlso Now < deadline
+        timer.Stop()
+        Return texts
+    End Function
+
+    Private Sub Collect(ByVal texts As List(Of String), ByVal seen As List(Of Form))
+        Dim field As FieldInfo = GetType(MessageBox).GetNestedType("MessageBoxForm", BindingFlags.NonPublic).GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For Each f As Form In New ArrayList(Application.OpenForms)
+            If f.GetType().Name = "MessageBoxForm" AndAlso Not seen.Contains(f) Then
+                seen.Add(f)
+                texts.Add(CStr(field.GetValue(f)))
+                f.Close()
+            End If
+        Next
+    End Sub
+
+End Module
