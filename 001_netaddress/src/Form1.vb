@@ -96,7 +96,7 @@ Partial Public Class Form1
     Sub Exemodify_db(ByVal iuid As Integer, ByVal strname As String, ByVal strjuso As String, ByVal iage As Integer, ByVal strphone As String)
         Dim sqlcmd As SqlCommand
         sqlcmd = sqlcon.CreateCommand()
-        sqlcmd.CommandText = "UPDATE person SET name = @name, juso = @juso, age = @age, phone = @phone WHERE uid = @uid"
+        sqlcmd.CommandText = "UPDATE person SET name = @name, address = @juso, age = @age, phone = @phone WHERE uid = @uid"
         sqlcmd.Parameters.AddWithValue("@name", Trim(strname))
         sqlcmd.Parameters.AddWithValue("@juso", Trim(strjuso))
         sqlcmd.Parameters.AddWithValue("@age", iage)
