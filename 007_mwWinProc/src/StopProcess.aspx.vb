@@ -1,13 +1,16 @@
 Imports System.Web.UI.MobileControls
 
 ''' <summary>
-''' Mobile page holding only a form. Page_Load is empty and the class makes no service calls, so the
-''' page shows only its markup.
+''' Mobile page with a text box and a command: the command stops the service at the index typed in
+''' the text box and says whether it did.
 ''' </summary>
 Public Class StopProcess
     Inherits System.Web.UI.MobileControls.MobilePage
 
     Protected WithEvents Form1 As System.Web.UI.MobileControls.Form
+    Protected WithEvents TextBox1 As System.Web.UI.MobileControls.TextBox
+    Protected WithEvents Command1 As System.Web.UI.MobileControls.Command
+    Protected WithEvents Label1 As System.Web.UI.MobileControls.Label
 
 #Region " Web Form Designer Generated Code "
 
@@ -32,6 +35,15 @@ Private Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs
     'Put user code to initialize the page here
 
 End Sub
+
+    Private Sub Command1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command1.Click
+        Dim mObj As New localhost.ProcessService
+        If IsNumeric(TextBox1.Text) AndAlso mObj.StopProcess(TextBox1.Text) Then
+            Label1.Text = "Service stopped"
+        Else
+            Label1.Text = "Service not stopped"
+        End If
+    End Sub
 
 
 End Class

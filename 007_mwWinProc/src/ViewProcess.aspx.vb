@@ -1,8 +1,8 @@
 Imports System.Web.UI.MobileControls
 
 ''' <summary>
-''' Holds a text box, a command and two labels. No control events are handled in this class, so
-''' pressing the command only posts the page back.
+''' Holds a text box, a command and two labels. The command looks up the service at the index typed
+''' in the text box and shows its name and status in the labels.
 ''' </summary>
 Public Class ViewProcess
     Inherits System.Web.UI.MobileControls.MobilePage
@@ -37,5 +37,18 @@ Private Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs
     'Put user code to initialize the page here
 
 End Sub
+
+    Private Sub Command1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command1.Click
+        Dim mObj As New localhost.ProcessService
+        Dim mService As localhost.ServiceClass = Nothing
+        If IsNumeric(TextBox1.Text) Then mService = mObj.ViewProcess(TextBox1.Text)
+        If mService Is Nothing Then
+            Label1.Text = "No such service"
+            Label2.Text = ""
+        Else
+            Label1.Text = mService.ServiceName
+            Label2.Text = mService.ServiceStatus
+        End If
+    End Sub
 
 End Class
