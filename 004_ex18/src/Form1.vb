@@ -407,7 +407,7 @@ Partial Public Class Form1
                 If sckRecv.qque.Count <> 0 Then
                     ' 크라이언트 한테서 받은 메세지굴림 주사위로 껀수를 디큐
                     strbuff = sckRecv.qque.Dequeue
-                    ActionDie(strbuff)
+                    Invoke(New MethodInvoker(Sub() ActionDie(strbuff)))
                     ' 서버는 받은 주사위로 액션
                     ' 주사위를 다시 자기 자신을 포함한 클라이언트 한테 보냄
                     sckServer.Send(strbuff)
@@ -429,13 +429,15 @@ Partial Public Class Form1
                     ' The first message from the server is this player's number. Every message
                     ' after that is a roll.
                     sGame.iMe = sckClient.qque.Dequeue
-                    txtmsg.Text = sGame.iMe
-                    Init_Game()
+                    Invoke(New MethodInvoker(Sub()
+                                                 txtmsg.Text = sGame.iMe
+                                                 Init_Game()
+                                             End Sub))
                     bIsFirst = False
                 Else
                     Dim strbuff As String = sckClient.qque.Dequeue
                     If String.Compare(strbuff, "") <> 0 Then
-                        ActionDie(strbuff)
+                        Invoke(New MethodInvoker(Sub() ActionDie(strbuff)))
                     End If
                     strbuff = ""
 
@@ -444,6 +446,23 @@ Partial Public Class Form1
             End If
             Thread.Sleep(100)
         Loop
+    End Sub
+
+    Private Sub btnServerStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnServerStart.Click
+        sckServer = New CMySckServer
+        sckServer.SetParentForm(Me)
+        bIsServer = True
+        ActionThread = New Thread(AddressOf ActRecvServer)
+        ActionThread.IsBackground = True
+        ActionThread.Start()
+    End Sub
+
+    Private Sub btnClientStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClientStart.Click
+        sckClient = New CMySckClient(System.Configuration.ConfigurationManager.AppSettings("ServerIP"), CMySckClient.iServerPort)
+        sckClient.SetForm(Me)
+        ActionThread = New Thread(AddressOf ActRecvClient)
+        ActionThread.IsBackground = True
+        ActionThread.Start()
     End Sub
 
     Private Sub txtmsg_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtmsg.KeyPress
@@ -472,6 +491,18 @@ Public Class CMySckClient
 
     Public qque As Queue            ' Recv로 수신한 것을 반환하는 큐
 
+    Public Sub New(ByVal sckSocket As Socket)
+        sckClient = sckSocket
+        qque = New Queue
+        RecvThread = New Thread(AddressOf Recv)
+        RecvThread.IsBackground = True
+        RecvThread.Start()
+    End Sub
+
+    Public Sub New(ByVal strIP As String, ByVal iPort As Integer)
+        Me.New(New TcpClient(strIP, iPort).Client)
+    End Sub
+
     Public Sub Recv()
         Dim barrBuff(1024) As Byte
         Dim strBuff As String
@@ -480,10 +511,10 @@ Public Class CMySckClient
             ' Receive fills the buffer from index 0, and the buffer is cleared after each
             ' conversion. Bytes from a longer earlier message therefore never show up in a shorter
             ' one.
-            sckClient.Receive(barrBuff, 1024, 0)
+            Dim iLen As Integer = sckClient.Receive(barrBuff, 1024, 0)
 
             ' 수신메세지를 스트링 변환
-            strBuff = New String(System.Text.Encoding.ASCII.GetChars(barrBuff))
+            strBuff = New String(System.Text.Encoding.ASCII.GetChars(barrBuff, 0, iLen))
 
             ' 바이트 배열을 클리어 한다.
             Array.Clear(barrBuff, 0, 1024)
@@ -528,6 +559,14 @@ Public Class CMySckServer
     Private ParentForm As Form1
     Private bThread As Boolean
     Public cllSocket As New Collection                     'cllSocket 선언
+
+    Public Sub New()
+        sckAccept.Bind(New System.Net.IPEndPoint(System.Net.IPAddress.Any, iServerPort))
+        sckAccept.Listen(5)
+        ListenThread = New Thread(AddressOf DoListen)
+        ListenThread.IsBackground = True
+        ListenThread.Start()
+    End Sub
 
     Public Sub SetParentForm(ByRef pf As Object)
         ParentForm = pf
