@@ -13,9 +13,10 @@ repo="$(dirname "$stubs")"
 run="$stubs/run"
 mkdir -p "$run/nginx-tmp"
 
-alive() { [ -f "$1" ] && kill -0 "$(cat "$1")" 2>/dev/null; }
+# alive PIDFILE NAME: the process in PIDFILE runs and is NAME (not a reused pid)
+alive() { [ -f "$1" ] && grep -qa "$2" "/proc/$(cat "$1")/cmdline" 2>/dev/null; }
 
-if ! alive "$run/mono-fastcgi.pid"; then
+if ! alive "$run/mono-fastcgi.pid" fastcgi-mono-server4; then
   apps="/ex17/:$repo/003_ex17/src/,/mwWinProc/:$repo/007_mwWinProc/src/,/wsWinProc/:$stubs/wsWinProc/"
   KRB5_CONFIG="$run/krb5.conf" KRB5CCNAME="FILE:$run/krb5cc" \
     setsid fastcgi-mono-server4 /applications="$apps" /socket=tcp:127.0.0.1:9001 \
@@ -24,7 +25,7 @@ if ! alive "$run/mono-fastcgi.pid"; then
   echo $! >"$run/mono-fastcgi.pid"
 fi
 
-if ! alive "$run/nginx.pid"; then
+if ! alive "$run/nginx.pid" nginx; then
   sed "s|@RUN@|$run|g" "$stubs/web/nginx.conf" >"$run/nginx.conf"
   nginx -e "$run/nginx-error.log" -c "$run/nginx.conf"
 fi
