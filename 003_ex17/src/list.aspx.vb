@@ -40,6 +40,43 @@ Public Class WebForm1
         End If
         objConn = SqlConnection1
         objConn.Open()
+
+        Dim iPageSize As Integer = 10
+        Dim objCmd As SqlClient.SqlCommand = objConn.CreateCommand
+        objCmd.CommandText = "select count(*) from board"
+        Dim iPageCount As Integer = (objCmd.ExecuteScalar() + iPageSize - 1) \ iPageSize
+
+        '글타래는 최신순, 답글은 부모 글 뒤에 lvl 순으로
+        objCmd.CommandText = "select uid, lvl, subject, name, signdate, readcount from board order by uid2 desc, lvl"
+        Dim manyRecord As SqlClient.SqlDataReader = objCmd.ExecuteReader()
+        Dim i As Integer = 0
+        While manyRecord.Read()
+            i = i + 1
+            If i > (ipage - 1) * iPageSize And i <= ipage * iPageSize Then
+                Dim row As New HtmlTableRow
+                AddCell(row, manyRecord("uid"))
+                AddCell(row, Replace(Space(Len(manyRecord("lvl")) - 1), " ", "&nbsp;&nbsp;") & _
+                    "<a href=""webform7.aspx?uid=" & manyRecord("uid") & """>" & Server.HtmlEncode(manyRecord("subject")) & "</a>")
+                AddCell(row, Server.HtmlEncode(manyRecord("name")))
+                AddCell(row, Server.HtmlEncode(Convert.ToString(manyRecord("signdate"))))
+                AddCell(row, Convert.ToString(manyRecord("readcount")))
+                tblList.Rows.Add(row)
+            End If
+        End While
+        manyRecord.Close()
+        objConn.Close()
+
+        If ipage > 1 Then hrefPrev.NavigateUrl = "list.aspx?page=" & (ipage - 1) Else hrefPrev.Visible = False
+        If ipage < iPageCount Then hrefNext.NavigateUrl = "list.aspx?page=" & (ipage + 1) Else hrefNext.Visible = False
+        For i = 1 To iPageCount
+            pageLink.InnerHtml = pageLink.InnerHtml & "<a href=""list.aspx?page=" & i & """>[" & i & "]</a> "
+        Next
+    End Sub
+
+    Private Sub AddCell(ByVal row As HtmlTableRow, ByVal html As String)
+        Dim cell As New HtmlTableCell
+        cell.InnerHtml = html
+        row.Cells.Add(cell)
     End Sub
 
 End Class

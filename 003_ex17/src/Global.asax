@@ -1,0 +1,1 @@
+<%@ Application Language="C#" Inherits="ex17.Global" %>
