@@ -4,6 +4,50 @@ using MSFlexGridLib;
 namespace AxMSFlexGridLib
 {
     /// <summary>
+    /// Every field is read back after the handlers run, so a handler may rewrite any of them.
+    /// </summary>
+    public class DMSFlexGridEvents_OLEDragDropEvent
+    {
+        public IVBDataObject data;
+        public int effect;
+        public short button;
+        public short shift;
+        public float x;
+        public float y;
+        public DMSFlexGridEvents_OLEDragDropEvent(IVBDataObject data, int effect, short button, short shift, float x, float y)
+        {
+            this.data = data;
+            this.effect = effect;
+            this.button = button;
+            this.shift = shift;
+            this.x = x;
+            this.y = y;
+        }
+    }
+    /// <summary>
+    /// Like OLEDragDrop, with the drag state; every field is read back.
+    /// </summary>
+    public class DMSFlexGridEvents_OLEDragOverEvent
+    {
+        public IVBDataObject data;
+        public int effect;
+        public short button;
+        public short shift;
+        public float x;
+        public float y;
+        public short state;
+        public DMSFlexGridEvents_OLEDragOverEvent(IVBDataObject data, int effect, short button, short shift, float x, float y, short state)
+        {
+            this.data = data;
+            this.effect = effect;
+            this.button = button;
+            this.shift = shift;
+            this.x = x;
+            this.y = y;
+            this.state = state;
+        }
+    }
+    /// <summary>
     /// Event object for completing a drag. Handlers can overwrite effect, and the multicaster
     /// copies the new value back to the grid.
     /// </summary>
@@ -71,6 +115,51 @@ namespace AxMSFlexGridLib
             this.row1 = row1;
             this.row2 = row2;
             this.cmp = cmp;
+        }
+    }
+    /// <summary>
+    /// The mouse event objects carry the button, shift state and position; nothing is read back.
+    /// </summary>
+    public class DMSFlexGridEvents_MouseUpEvent
+    {
+        public short button;
+        public short shift;
+        public int x;
+        public int y;
+        public DMSFlexGridEvents_MouseUpEvent(short button, short shift, int x, int y)
+        {
+            this.button = button;
+            this.shift = shift;
+            this.x = x;
+            this.y = y;
+        }
+    }
+    public class DMSFlexGridEvents_MouseMoveEvent
+    {
+        public short button;
+        public short shift;
+        public int x;
+        public int y;
+        public DMSFlexGridEvents_MouseMoveEvent(short button, short shift, int x, int y)
+        {
+            this.button = button;
+            this.shift = shift;
+            this.x = x;
+            this.y = y;
+        }
+    }
+    public class DMSFlexGridEvents_MouseDownEvent
+    {
+        public short button;
+        public short shift;
+        public int x;
+        public int y;
+        public DMSFlexGridEvents_MouseDownEvent(short button, short shift, int x, int y)
+        {
+            this.button = button;
+            this.shift = shift;
+            this.x = x;
+            this.y = y;
         }
     }
     /// <summary>

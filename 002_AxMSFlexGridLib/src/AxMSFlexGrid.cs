@@ -7,6 +7,7 @@ using System.Drawing;
 using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
 using System.Windows.Forms;
+using Font = System.Drawing.Font;
 
 namespace AxMSFlexGridLib
 {
@@ -75,6 +76,10 @@ namespace AxMSFlexGridLib
 		private DMSFlexGridEvents_KeyDownEventHandler eventMulticaster_KeyDownEvent;
 
 		private EventHandler eventMulticaster_ClickEvent;
+
+		public AxMSFlexGrid() : base("6262d3a0-531b-11cf-91f6-c2863c385e30")
+		{
+		}
 
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
 		[DispIdAttribute(4)]
