@@ -1,7 +1,7 @@
 Public Class Form1
 
-    Private rRoulette As Roulette
-    Private MyThread As Threading.Thread
+    Private rRoulette As New Roulette
+    Private MyThread As New Threading.Thread(AddressOf rRoulette.Run)
 
     Public Sub New()
         MyBase.New()
@@ -23,7 +23,8 @@ Public Class Form1
         Static nTotal As Integer          '현재 상금 금액을 누적한다.
 
         ' Each click moves one step: unstarted starts, suspended resumes, running suspends and
-        ' pays out; other states do nothing.
+        ' pays out; other states do nothing. A running roulette waits on the form's thread while
+        ' its label changes, so WaitSleepJoin counts as running.
         Select Case MyThread.ThreadState
             Case Threading.ThreadState.Unstarted
                 MyThread.Start()
@@ -31,7 +32,7 @@ Public Class Form1
             Case Threading.ThreadState.Suspended
                 MyThread.Resume()
                 sender.text = "정지"
-            Case Threading.ThreadState.Running
+            Case Threading.ThreadState.Running, Threading.ThreadState.WaitSleepJoin
                 MyThread.Suspend()
                 sender.text = "누르세요"
                 ' If the label still shows its startup text, no case matches and the total stays

@@ -19,6 +19,7 @@ Class Roulette
                 i = 0
             End If
 
+            lblLabel.Invoke(Sub()
             Select Case i
                 Case 0
                     lblLabel.Text = "하트"
@@ -29,6 +30,7 @@ Class Roulette
                 Case 3
                     lblLabel.Text = "자몽"
             End Select
+            End Sub)
         Loop
 
     End Sub

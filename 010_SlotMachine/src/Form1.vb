@@ -10,8 +10,8 @@ Public Class Form1
 
     End Sub
 
-    Dim sSlot1, sSlot2, sSlot3 As Slot
-    Dim MyThread1, MyThread2, MyThread3 As Threading.Thread
+    Dim sSlot1 As New Slot, sSlot2 As New Slot, sSlot3 As New Slot
+    Dim MyThread1 As New Threading.Thread(AddressOf sSlot1.Run), MyThread2 As New Threading.Thread(AddressOf sSlot2.Run), MyThread3 As New Threading.Thread(AddressOf sSlot3.Run)
     Public i As Integer
 
     <STAThread()> Public Shared Sub Main()
@@ -43,7 +43,7 @@ Public Class Form1
             Case Threading.ThreadState.Suspended, Threading.ThreadState.SuspendRequested, Threading.ThreadState.WaitSleepJoin Or Threading.ThreadState.SuspendRequested
                 tThread.[Resume]()
                 sender.text = "정지"
-            Case Threading.ThreadState.Running
+            Case Threading.ThreadState.Running, Threading.ThreadState.WaitSleepJoin
                 tThread.Suspend()
                 sender.text = "누르세요"
         End Select
@@ -84,9 +84,11 @@ Friend Class Slot
 
     Sub Run()
         Do
-            ' SetSync takes this same lock again, which Monitor allows on the same thread.
+            ' SetSync takes this same lock again, which Monitor allows on the same thread. The label
+            ' is set on the form's thread, where this thread waits (WaitSleepJoin).
             SyncLock nSync
-                currentControl.Text = SetSync()
+                Dim n As Integer = SetSync()
+                currentControl.Invoke(Sub() currentControl.Text = n)
             End SyncLock
         Loop
     End Sub

@@ -1,0 +1,29 @@
+Public Class RouletteTests
+
+    <Fact>
+    Public Sub StartCyclesStopPaysTheRunningTotalAndStartResumes()
+        Dim form As New Roulette.Form1()
+        form.Show()
+        Dim button As Button = CType(form.Controls.Find("btnStartStop", True)(0), Button)
+        Dim label As Label = CType(form.Controls.Find("lblRoulette", True)(0), Label)
+        Dim prizes As New Dictionary(Of String, Integer) From {{"하트", 100}, {"별", 200}, {"레몬", 300}, {"자몽", 400}}
+        Dim total As Integer
+        For round As Integer = 1 To 2
+            button.PerformClick()
+            Assert.Equal("정지", button.Text)
+            Dim shown As New HashSet(Of String)
+            Dim deadline As Date = Now.AddSeconds(5)
+            Do While shown.Count < 3 AndAlso Now < deadline
+                Application.DoEvents()
+                If prizes.ContainsKey(label.Text) Then shown.Add(label.Text)
+            Loop
+            Assert.Equal(3, shown.Count)
+            total += prizes(label.Text)
+            Dim texts = MessageBoxes.Shown(AddressOf button.PerformClick, 1)
+            Assert.Equal({"현재의 당첨금액은 " & total & "입니다."}, texts)
+            Assert.Equal("누르세요", button.Text)
+        Next
+        form.Close()
+    End Sub
+
+End Class
