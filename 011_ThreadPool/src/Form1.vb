@@ -25,7 +25,8 @@ Public Class Form1
 	End Sub
 
 	Private Sub msg(ByVal state As Object)
-		' Runs on a pool thread with no owner, so the box doesn't block the form.
-		MessageBox.Show(CStr(state))
+		' Runs on a pool thread; the box is shown on the form's thread, as Mono's Windows Forms
+		' crash when boxes are drawn on several threads at once.
+		Invoke(Sub() MessageBox.Show(CStr(state)))
 	End Sub
 End Class

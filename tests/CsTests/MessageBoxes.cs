@@ -25,6 +25,6 @@ static class MessageBoxes
     {
         var field = typeof(MessageBox).GetNestedType("MessageBoxForm", BindingFlags.NonPublic).GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance);
         foreach (Form f in new ArrayList(Application.OpenForms))
-            if (f.GetType().Name == "MessageBoxForm" && !seen.Contains(f)) { seen.Add(f); texts.Add((string)field.GetValue(f)); f.Close(); }
+            if (f.GetType().Name == "MessageBoxForm" && !seen.Contains(f)) { seen.Add(f); texts.Add((string)field.GetValue(f)); f.BeginInvoke(new MethodInvoker(f.Close)); }
     }
 }

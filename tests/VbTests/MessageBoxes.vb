@@ -22,15 +22,20 @@ Module MessageBoxes
         Return texts
     End Function
 
+    ' Closes only the newest box, on its own thread, as a user closes the box on top first.
     Private Sub Collect(ByVal texts As List(Of String), ByVal seen As List(Of Form))
         Dim field As FieldInfo = GetType(MessageBox).GetNestedType("MessageBoxForm", BindingFlags.NonPublic).GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim top As Form = Nothing
         For Each f As Form In New ArrayList(Application.OpenForms)
-            If f.GetType().Name = "MessageBoxForm" AndAlso Not seen.Contains(f) Then
-                seen.Add(f)
-                texts.Add(CStr(field.GetValue(f)))
-                f.Close()
+            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso Not f.IsDisposed Then
+                If Not seen.Contains(f) Then
+                    seen.Add(f)
+                    texts.Add(CStr(field.GetValue(f)))
+                End If
+                top = f
             End If
         Next
+        If top IsNot Nothing Then top.BeginInvoke(New MethodInvoker(AddressOf top.Close))
     End Sub
 
 End Module
