@@ -1,4 +1,3 @@
-Imports System.Collections.Generic
 Imports System.Reflection
 
 ' Closes the message boxes that a form shows while a test drives it, on any thread, and keeps
