@@ -8,16 +8,17 @@ Public Class RouletteTests
         Dim label As Label = CType(form.Controls.Find("lblRoulette", True)(0), Label)
         Dim prizes As New Dictionary(Of String, Integer) From {{"하트", 100}, {"별", 200}, {"레몬", 300}, {"자몽", 400}}
         Dim total As Integer
+        Dim shown As New HashSet(Of String)
+        AddHandler label.TextChanged, Sub() shown.Add(label.Text)
         For round As Integer = 1 To 2
             button.PerformClick()
             Assert.Equal("정지", button.Text)
-            Dim shown As New HashSet(Of String)
+            shown.Clear()
             Dim deadline As Date = Now.AddSeconds(5)
-            Do While shown.Count < 3 AndAlso Now < deadline
+            Do While shown.Count < 4 AndAlso Now < deadline
                 Application.DoEvents()
-                If prizes.ContainsKey(label.Text) Then shown.Add(label.Text)
             Loop
-            Assert.Equal(3, shown.Count)
+            Assert.True(shown.SetEquals(prizes.Keys))
             total += prizes(label.Text)
             Dim texts = MessageBoxes.Shown(AddressOf button.PerformClick, 1)
             Assert.Equal({"현재의 당첨금액은 " & total & "입니다."}, texts)
