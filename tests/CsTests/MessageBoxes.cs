@@ -21,10 +21,17 @@ static class MessageBoxes
         return texts;
     }
 
+    // Closes only the newest box, on its own thread, as a user closes the box on top first.
     static void Collect(List<string> texts, List<Form> seen)
     {
         var field = typeof(MessageBox).GetNestedType("MessageBoxForm", BindingFlags.NonPublic).GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance);
+        Form top = null;
         foreach (Form f in new ArrayList(Application.OpenForms))
-            if (f.GetType().Name == "MessageBoxForm" && !seen.Contains(f)) { seen.Add(f); texts.Add((string)field.GetValue(f)); f.BeginInvoke(new MethodInvoker(f.Close)); }
+            if (f.GetType().Name == "MessageBoxForm" && f.Visible && !f.IsDisposed)
+            {
+                if (!seen.Contains(f)) { seen.Add(f); texts.Add((string)field.GetValue(f)); }
+                top = f;
+            }
+        if (top != null) top.BeginInvoke(new MethodInvoker(top.Close));
     }
 }
