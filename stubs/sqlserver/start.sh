@@ -40,7 +40,7 @@ EOF
   kadmin.local -r "$realm" -q "addprinc -pw standin $(id -un)" >>"$run/kdc-setup.log" 2>&1
   kadmin.local -r "$realm" -q "addprinc -randkey MSSQLSvc/localhost" >>"$run/kdc-setup.log" 2>&1
 fi
-if [ "$(ps -o comm= -p "$(cat "$run/krb5kdc.pid" 2>/dev/null || echo 0)" 2>/dev/null || true)" != krb5kdc ]; then
+if ! grep -qa krb5kdc "/proc/$(cat "$run/krb5kdc.pid" 2>/dev/null)/cmdline" 2>/dev/null; then
   krb5kdc -P "$run/krb5kdc.pid"
 fi
 echo standin | kinit "$(id -un)@$realm" >/dev/null
