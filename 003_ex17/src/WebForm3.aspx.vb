@@ -132,7 +132,7 @@ Public Class WebForm3
         sqlcmd.Parameters.AddWithValue("@subject", txtSubject.Value)
         sqlcmd.Parameters.AddWithValue("@homepage", txtHomepage.Value)
         sqlcmd.Parameters.AddWithValue("@contents", txtContents.Value)
-        sqlcmd.Parameters.AddWithValue("@signdate", Format(Now, "yyyyMMdd hh:mm:ss"))
+        sqlcmd.Parameters.AddWithValue("@signdate", Format(Now, "yyyyMMdd HH:mm:ss"))
         sqlcmd.ExecuteNonQuery()
 
         connection.Close()

@@ -119,6 +119,9 @@ Public Class Ex17Tests
         ' A, AA, AAA, AB: each reply after its parent, indented by its depth
         Assert.Equal({thread & " 0", aa & " 1", aaa & " 2", ab & " 1"}, Rows().Take(4).Select(Function(r) r(0) & " " & r(1)))
         Assert.Equal("[RE] 답변" & Tag, Rows()(3)(2))
+        ' Write and reply both date a post on a 24-hour clock.
+        Dim dated = Function(r As String()) Date.ParseExact(r(4), "yyyyMMdd HH:mm:ss", Nothing)
+        Assert.InRange((dated(Rows()(3)) - dated(Rows()(0))).TotalSeconds, 0, 60)
     End Sub
 
     <Fact>
