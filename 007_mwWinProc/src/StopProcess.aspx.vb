@@ -38,7 +38,8 @@ End Sub
 
     Private Sub Command1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command1.Click
         Dim mObj As New localhost.ProcessService
-        If IsNumeric(TextBox1.Text) AndAlso mObj.StopProcess(TextBox1.Text) Then
+        Dim index As Integer
+        If Integer.TryParse(TextBox1.Text, index) AndAlso mObj.StopProcess(index) Then
             Label1.Text = "Service stopped"
         Else
             Label1.Text = "Service not stopped"

@@ -41,7 +41,8 @@ End Sub
     Private Sub Command1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command1.Click
         Dim mObj As New localhost.ProcessService
         Dim mService As localhost.ServiceClass = Nothing
-        If IsNumeric(TextBox1.Text) Then mService = mObj.ViewProcess(TextBox1.Text)
+        Dim index As Integer
+        If Integer.TryParse(TextBox1.Text, index) Then mService = mObj.ViewProcess(index)
         If mService Is Nothing Then
             Label1.Text = "No such service"
             Label2.Text = ""

@@ -46,15 +46,21 @@ Public Class MwWinProcTests
         Dim html = Post("ViewProcess.aspx", "Command1", "0")
         Assert.Equal(service.ServiceName, Span(html, "Label1"))
         Assert.Equal(service.ServiceStatus, Span(html, "Label2"))
-        html = Post("ViewProcess.aspx", "Command1", CStr(proxy.ProcessCount()))
-        Assert.Equal("No such service", Span(html, "Label1"))
-        Assert.Equal("", Span(html, "Label2"))
+        For Each index In {CStr(proxy.ProcessCount()), "1.5", "2147483648"}
+            html = Post("ViewProcess.aspx", "Command1", index)
+            Assert.Equal("No such service", Span(html, "Label1"))
+            Assert.Equal("", Span(html, "Label2"))
+        Next
     End Sub
 
     <Fact>
     Public Sub StopProcessStopsTheServiceOnceThenViewShowsItStopped()
         Dim proxy As New mwWinProc.localhost.ProcessService
         proxy.StartProcess(2)
+        ' Only a whole Integer is an index: 1.5 stops nothing, so service 2 is still running below.
+        For Each index In {"1.5", "2147483648"}
+            Assert.Equal("Service not stopped", Span(Post("StopProcess.aspx", "Command1", index), "Label1"))
+        Next
         Assert.Equal("Service stopped", Span(Post("StopProcess.aspx", "Command1", "2"), "Label1"))
         Assert.Equal("Stopped", Span(Post("ViewProcess.aspx", "Command1", "2"), "Label2"))
         Assert.Equal("Service not stopped", Span(Post("StopProcess.aspx", "Command1", "2"), "Label1"))
