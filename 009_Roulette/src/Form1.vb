@@ -22,18 +22,24 @@ Public Class Form1
         ' Static keeps the total across clicks for the life of the form; it is never reset.
         Static nTotal As Integer          '현재 상금 금액을 누적한다.
 
-        ' Each click moves one step: unstarted starts, suspended resumes, running suspends and
-        ' pays out; other states do nothing. A running roulette waits on the form's thread while
-        ' its label changes, so WaitSleepJoin counts as running.
+        ' Each click moves one step: unstarted starts, suspended resumes, running stops and pays
+        ' out the symbol left showing; other states do nothing. A running roulette waits on the
+        ' form's thread while its label changes, so WaitSleepJoin counts as running. Stopping sets
+        ' the roulette's flag and keeps showing its symbols until it has suspended its own thread,
+        ' between two symbols; a suspend from here could catch it inside a label change.
         Select Case MyThread.ThreadState
             Case Threading.ThreadState.Unstarted
                 MyThread.Start()
                 sender.text = "정지"
             Case Threading.ThreadState.Suspended
+                rRoulette.bStop = False
                 MyThread.Resume()
                 sender.text = "정지"
             Case Threading.ThreadState.Running, Threading.ThreadState.WaitSleepJoin
-                MyThread.Suspend()
+                rRoulette.bStop = True
+                Do Until MyThread.ThreadState = Threading.ThreadState.Suspended
+                    Application.DoEvents()
+                Loop
                 sender.text = "누르세요"
                 ' If the label still shows its startup text, no case matches and the total stays
                 ' unchanged.

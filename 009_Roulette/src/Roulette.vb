@@ -1,5 +1,9 @@
 Class Roulette
     Private lblLabel As Label
+    Private i As Integer
+    ' 정지 sets this: Run suspends its own thread once the symbol it is setting is shown. Resuming
+    ' clears it.
+    Public bStop As Boolean
 
     Public Sub SetLabel(ByVal lblTemp As Label)
 
@@ -8,8 +12,6 @@ Class Roulette
     End Sub
 
     Public Sub Run()
-        Dim i As Integer
-
         ' i runs 1, 2, 3, 4, 0 and repeats, so the first symbol shown is 별; at 4 no case matches
         ' and the previous symbol stays shown.
         Do
@@ -19,19 +21,25 @@ Class Roulette
                 i = 0
             End If
 
-            lblLabel.Invoke(Sub()
-            Select Case i
-                Case 0
-                    lblLabel.Text = "하트"
-                Case 1
-                    lblLabel.Text = "별"
-                Case 2
-                    lblLabel.Text = "레몬"
-                Case 3
-                    lblLabel.Text = "자몽"
-            End Select
-            End Sub)
+            ' The label is set on the form's thread, where this thread waits (WaitSleepJoin).
+            lblLabel.Invoke(New MethodInvoker(AddressOf ShowSymbol))
+            If bStop Then Threading.Thread.CurrentThread.Suspend()
         Loop
+
+    End Sub
+
+    Private Sub ShowSymbol()
+
+        Select Case i
+            Case 0
+                lblLabel.Text = "하트"
+            Case 1
+                lblLabel.Text = "별"
+            Case 2
+                lblLabel.Text = "레몬"
+            Case 3
+                lblLabel.Text = "자몽"
+        End Select
 
     End Sub
 

@@ -19,8 +19,9 @@ Public Class RouletteTests
                 Application.DoEvents()
             Loop
             Assert.True(shown.SetEquals(prizes.Keys))
-            total += prizes(label.Text)
             Dim texts = MessageBoxes.Shown(AddressOf button.PerformClick, 1)
+            ' The prize paid is the symbol left showing once the box has gone.
+            total += prizes(label.Text)
             Assert.Equal({"현재의 당첨금액은 " & total & "입니다."}, texts)
             Assert.Equal("누르세요", button.Text)
         Next
