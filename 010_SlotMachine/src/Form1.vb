@@ -28,12 +28,12 @@ Public Class Form1
     End Sub
 
     Private Sub btnStartStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStartStop.Click
-        ThreadProcess(MyThread1, sender)
-        ThreadProcess(MyThread2, sender)
-        ThreadProcess(MyThread3, sender)
+        ThreadProcess(MyThread1, sSlot1, sender)
+        ThreadProcess(MyThread2, sSlot2, sender)
+        ThreadProcess(MyThread3, sSlot3, sender)
     End Sub
 
-    Private Sub ThreadProcess(ByVal tThread As Threading.Thread, ByVal sender As Object)
+    Private Sub ThreadProcess(ByVal tThread As Threading.Thread, ByVal sSlot As Slot, ByVal sender As Object)
         Select Case tThread.ThreadState
             Case Threading.ThreadState.Unstarted
                 tThread.Start()
@@ -41,12 +41,23 @@ Public Class Form1
             ' ThreadState is a flag set, and Select Case matches only these exact values, so any
             ' other combination does nothing on click.
             Case Threading.ThreadState.Suspended, Threading.ThreadState.SuspendRequested, Threading.ThreadState.WaitSleepJoin Or Threading.ThreadState.SuspendRequested
+                sSlot.bStop = False
                 tThread.[Resume]()
                 sender.text = "정지"
+            ' A running slot waits (WaitSleepJoin) while this thread sets its label. Stopping sets the
+            ' slot's flag, and the slot suspends itself once its label is set: a suspend from here
+            ' could catch it inside a label change and freeze the form.
             Case Threading.ThreadState.Running, Threading.ThreadState.WaitSleepJoin
-                tThread.Suspend()
+                sSlot.bStop = True
                 sender.text = "누르세요"
         End Select
+    End Sub
+
+    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        ' The slot threads run forever: end them, running, stopped or never started.
+        MyThread1.Abort()
+        MyThread2.Abort()
+        MyThread3.Abort()
     End Sub
 
 End Class
@@ -54,6 +65,9 @@ End Class
 Friend Class Slot
     Dim currentControl As New System.Windows.Forms.Control
     Public nSync As Form1
+    Dim nCount As Integer
+    ' 정지 sets this: Run suspends its own thread once the label shows its count. Resuming clears it.
+    Public bStop As Boolean
 
     Public Sub SetControl(ByVal tempControl As System.Windows.Forms.Control)
         currentControl = tempControl
@@ -85,11 +99,17 @@ Friend Class Slot
     Sub Run()
         Do
             ' SetSync takes this same lock again, which Monitor allows on the same thread. The label
-            ' is set on the form's thread, where this thread waits (WaitSleepJoin).
+            ' is set outside the lock, on the form's thread, where this thread waits (WaitSleepJoin):
+            ' the form's Dispose takes the same lock.
             SyncLock nSync
-                Dim n As Integer = SetSync()
-                currentControl.Invoke(Sub() currentControl.Text = n)
+                nCount = SetSync()
             End SyncLock
+            currentControl.Invoke(New MethodInvoker(AddressOf ShowCount))
+            If bStop Then Threading.Thread.CurrentThread.Suspend()
         Loop
+    End Sub
+
+    Sub ShowCount()
+        currentControl.Text = nCount
     End Sub
 End Class
