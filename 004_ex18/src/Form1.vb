@@ -335,6 +335,9 @@ Partial Public Class Form1
         Return iMove
     End Function
 
+    ' Receiving threads move the pieces on the form's thread through this delegate.
+    Private Delegate Sub ActionDieHandler(ByVal iMove As Integer)
+
     Private Sub ActionDie(ByVal iMove As Integer)
         Dim i As Integer
         Dim j As Integer
@@ -407,7 +410,7 @@ Partial Public Class Form1
                 If sckRecv.qque.Count <> 0 Then
                     ' 크라이언트 한테서 받은 메세지굴림 주사위로 껀수를 디큐
                     strbuff = sckRecv.qque.Dequeue
-                    Invoke(New MethodInvoker(Sub() ActionDie(strbuff)))
+                    Invoke(New ActionDieHandler(AddressOf ActionDie), New Object() {CInt(strbuff)})
                     ' 서버는 받은 주사위로 액션
                     ' 주사위를 다시 자기 자신을 포함한 클라이언트 한테 보냄
                     sckServer.Send(strbuff)
@@ -429,15 +432,12 @@ Partial Public Class Form1
                     ' The first message from the server is this player's number. Every message
                     ' after that is a roll.
                     sGame.iMe = sckClient.qque.Dequeue
-                    Invoke(New MethodInvoker(Sub()
-                                                 txtmsg.Text = sGame.iMe
-                                                 Init_Game()
-                                             End Sub))
+                    Invoke(New MethodInvoker(AddressOf ShowMe))
                     bIsFirst = False
                 Else
                     Dim strbuff As String = sckClient.qque.Dequeue
                     If String.Compare(strbuff, "") <> 0 Then
-                        Invoke(New MethodInvoker(Sub() ActionDie(strbuff)))
+                        Invoke(New ActionDieHandler(AddressOf ActionDie), New Object() {CInt(strbuff)})
                     End If
                     strbuff = ""
 
@@ -446,6 +446,12 @@ Partial Public Class Form1
             End If
             Thread.Sleep(100)
         Loop
+    End Sub
+
+    ' Shows the player's number that the server handed out and sets up the board.
+    Private Sub ShowMe()
+        txtmsg.Text = sGame.iMe
+        Init_Game()
     End Sub
 
     Private Sub btnServerStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnServerStart.Click

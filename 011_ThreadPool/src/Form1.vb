@@ -27,6 +27,8 @@ Public Class Form1
 	Private Sub msg(ByVal state As Object)
 		' Runs on a pool thread; the box is shown on the form's thread, as Mono's Windows Forms
 		' crash when boxes are drawn on several threads at once.
-		Invoke(Sub() MessageBox.Show(CStr(state)))
+		Invoke(New ShowMessage(AddressOf MessageBox.Show), New Object() {CStr(state)})
 	End Sub
+
+	Private Delegate Function ShowMessage(ByVal text As String) As DialogResult
 End Class
