@@ -127,7 +127,7 @@ Public Class WebForm3
         sqlcmd.Parameters.AddWithValue("@uid2", uid2)
         sqlcmd.Parameters.AddWithValue("@lvl", newlvl)
         sqlcmd.Parameters.AddWithValue("@name", Trim(txtName.Value))
-        sqlcmd.Parameters.AddWithValue("@password", pswPassword.Value)
+        sqlcmd.Parameters.AddWithValue("@password", Password.Hash(pswPassword.Value))
         sqlcmd.Parameters.AddWithValue("@email", txtEmail.Value)
         sqlcmd.Parameters.AddWithValue("@subject", txtSubject.Value)
         sqlcmd.Parameters.AddWithValue("@homepage", txtHomepage.Value)

@@ -85,7 +85,7 @@ Public Class WebForm2
         strLevel = manyRecord.GetValue(2)
         manyRecord.Close()
 
-        If (pswPassword.Value = strPassword) Then
+        If (Password.Matches(pswPassword.Value, strPassword)) Then
             strSQL = "select lvl FROM board WHERE uid2 = " & iGroup & " AND len(lvl) = len(@lvl)+1 AND CHARINDEX(@lvl,lvl) = 1 ORDER BY lvl DESC"
             objCmd.CommandText = strSQL
             objCmd.Parameters.AddWithValue("@lvl", strLevel)

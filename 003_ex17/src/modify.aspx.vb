@@ -90,7 +90,7 @@ Public Class WebForm4
 
         strPassword = manyRecord.GetValue(0)
         manyRecord.Close()
-        If (pswPassword.Value = strPassword) Then
+        If (Password.Matches(pswPassword.Value, strPassword)) Then
             strSQL = "update board set name = @name, email = @email, subject = @subject, homepage = @homepage, contents = @contents where uid=@uid"
             objCmd.CommandText = strSQL
             objCmd.Parameters.AddWithValue("@name", If(Request("txtName"), ""))

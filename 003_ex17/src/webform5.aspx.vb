@@ -65,7 +65,7 @@ Public Class WebForm5
         cmd.Parameters.AddWithValue("@uid", new_uid.ToString)
         cmd.Parameters.AddWithValue("@uid2", new_uid2.ToString)
         cmd.Parameters.AddWithValue("@name", Trim(txtName.Value))
-        cmd.Parameters.AddWithValue("@password", pswPassword.Value)
+        cmd.Parameters.AddWithValue("@password", Password.Hash(pswPassword.Value))
         cmd.Parameters.AddWithValue("@email", txtEmail.Value)
         cmd.Parameters.AddWithValue("@subject", txtSubject.Value)
         cmd.Parameters.AddWithValue("@homepage", txtHomepage.Value)

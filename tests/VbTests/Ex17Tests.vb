@@ -57,6 +57,17 @@ Public Class Ex17Tests
         Return list
     End Function
 
+    ' A post's password as the database holds it.
+    Private Shared Function Stored(ByVal uid As String) As String
+        Using con As New Data.SqlClient.SqlConnection("Data Source=localhost;Integrated Security=SSPI;Initial Catalog=netboard")
+            con.Open()
+            Dim cmd = con.CreateCommand()
+            cmd.CommandText = "select password from board where uid = @uid"
+            cmd.Parameters.AddWithValue("@uid", CInt(uid))
+            Return CStr(cmd.ExecuteScalar())
+        End Using
+    End Function
+
     Private Function Row(ByVal subject As String) As String()
         Return Rows().Find(Function(r) r(2) = subject & Tag)
     End Function
@@ -116,6 +127,8 @@ Public Class Ex17Tests
         Assert.Contains("홍길동님의 글입니다." & vbLf & vbCr & ":한 줄" & vbCr & vbLf & ":두 줄</textarea>", form)
         Dim aa = Post(Nothing, thread), ab = Post(Nothing, thread), aaa = Post(Nothing, aa)
         Assert.Contains("value=""[RE] 답변" & Tag & """", Send("reply.aspx?uid=" & aa))
+        ' A reply's password, like a new post's, is not stored as its text.
+        Assert.NotEqual("pw", Stored(aa))
         ' A, AA, AAA, AB: each reply after its parent, indented by its depth
         Assert.Equal({thread & " 0", aa & " 1", aaa & " 2", ab & " 1"}, Rows().Take(4).Select(Function(r) r(0) & " " & r(1)))
         Assert.Equal("[RE] 답변" & Tag, Rows()(3)(2))
@@ -127,6 +140,7 @@ Public Class Ex17Tests
     <Fact>
     Public Sub ModifyChangesThePostOnlyWithItsPassword()
         Dim uid = Post("수정")
+        Assert.NotEqual("pw", Stored(uid))
         Dim form = Send("modify.aspx?uid=" & uid)
         For Each s In {"value=""홍길동""", "value=""a@b.c""", "value=""http://h""", "value=""수정" & Tag & """", ">본문</textarea>"}
             Assert.Contains(s, form)
