@@ -38,30 +38,33 @@ Public Class WebForm3
             connection = New System.Data.SqlClient.SqlConnection("data source=dbserver.example;initial catalog=netboard;persist security info=False;user id=sa;workstation id=dbserver.example;packet size=4096")
 
             connection.Open()
-            Dim sqlcmd As System.Data.SqlClient.SqlCommand
-            sqlcmd = connection.CreateCommand
-            Dim sqlqry As String
+            Try
+                Dim sqlcmd As System.Data.SqlClient.SqlCommand
+                sqlcmd = connection.CreateCommand
+                Dim sqlqry As String
 
-            sqlqry = "select * from board where uid=@uid"
-            sqlcmd.CommandText = sqlqry
-            sqlcmd.Parameters.AddWithValue("@uid", Request("uid"))
-            Dim reader As System.Data.SqlClient.SqlDataReader
-            reader = sqlcmd.ExecuteReader
+                sqlqry = "select * from board where uid=@uid"
+                sqlcmd.CommandText = sqlqry
+                sqlcmd.Parameters.AddWithValue("@uid", If(Request("uid"), ""))
+                Dim reader As System.Data.SqlClient.SqlDataReader
+                reader = sqlcmd.ExecuteReader
 
-            reader.Read()
+                If Not reader.Read() Then Response.Redirect("list.aspx")
 
-            txtSubject.Value = reader.GetValue(6)
+                txtSubject.Value = reader.GetValue(6)
 
-            If Mid(txtSubject.Value, 1, 5) <> "[RE] " Then
-                txtSubject.Value = "[RE] " & txtSubject.Value
-            End If
+                If Mid(txtSubject.Value, 1, 5) <> "[RE] " Then
+                    txtSubject.Value = "[RE] " & txtSubject.Value
+                End If
 
-            txtContents.Value = vbLf & vbCr & vbLf & vbCr & reader.GetValue(3) & "님의 글입니다." & vbLf + vbCr
-            txtContents.Value = txtContents.Value & ":" & Replace(Replace(reader.GetValue(8), "<br>", vbCr), vbLf, vbLf & ":")
-            '따옴표를 보여주기위해서 ":"을 더했다.
+                txtContents.Value = vbLf & vbCr & vbLf & vbCr & reader.GetValue(3) & "님의 글입니다." & vbLf + vbCr
+                txtContents.Value = txtContents.Value & ":" & Replace(Replace(reader.GetValue(8), "<br>", vbCr), vbLf, vbLf & ":")
+                '따옴표를 보여주기위해서 ":"을 더했다.
 
-            reader.Close()
-            connection.Close()
+                reader.Close()
+            Finally
+                connection.Close()
+            End Try
         End If
 
     End Sub
@@ -71,71 +74,73 @@ Public Class WebForm3
         connection = New System.Data.SqlClient.SqlConnection("Data Source=localhost;Integrated Security=SSPI;Initial Catalog=netboard")
 
         connection.Open()
-        Dim sqlcmd As System.Data.SqlClient.SqlCommand
-        sqlcmd = connection.CreateCommand
-        Dim sqlqry As String
+        Try
+            Dim sqlcmd As System.Data.SqlClient.SqlCommand
+            sqlcmd = connection.CreateCommand
+            Dim sqlqry As String
 
-        sqlqry = "select max(uid) from board "
-        sqlcmd.CommandText = sqlqry
-        Dim reader As System.Data.SqlClient.SqlDataReader
+            sqlqry = "select max(uid) from board "
+            sqlcmd.CommandText = sqlqry
+            Dim reader As System.Data.SqlClient.SqlDataReader
 
-        reader = sqlcmd.ExecuteReader
-        reader.Read()
-        Dim uid As Integer = reader.GetValue(0)
-        reader.Close()
+            reader = sqlcmd.ExecuteReader
+            reader.Read()
+            Dim uid As Integer = reader.GetValue(0)
+            reader.Close()
 
-        Dim uid2 As Integer
-        Dim lvl As String
-        Dim newlvl As String
+            Dim uid2 As Integer
+            Dim lvl As String
+            Dim newlvl As String
 
-        sqlqry = "select uid2, lvl from board where uid = @uid"
-        sqlcmd.CommandText = sqlqry
-        sqlcmd.Parameters.Clear()
-        sqlcmd.Parameters.AddWithValue("@uid", Request("uid"))
-        reader = sqlcmd.ExecuteReader
-        reader.Read()
-        uid2 = reader.GetValue(0)
-        lvl = reader.GetValue(1)
-        uid = uid + 1
+            sqlqry = "select uid2, lvl from board where uid = @uid"
+            sqlcmd.CommandText = sqlqry
+            sqlcmd.Parameters.Clear()
+            sqlcmd.Parameters.AddWithValue("@uid", Request("uid"))
+            reader = sqlcmd.ExecuteReader
+            If Not reader.Read() Then Response.Redirect("list.aspx")
+            uid2 = reader.GetValue(0)
+            lvl = reader.GetValue(1)
+            uid = uid + 1
 
-        reader.Close()
+            reader.Close()
 
-        sqlqry = "select lvl,right(lvl,1) FROM board WHERE uid2 = @uid2 AND len(lvl) = len(@lvl)+1 AND CHARINDEX(@lvl,lvl) = 1 ORDER BY lvl DESC"
-        sqlcmd.CommandText = sqlqry
-        sqlcmd.Parameters.Clear()
-        sqlcmd.Parameters.AddWithValue("@uid2", uid2)
-        sqlcmd.Parameters.AddWithValue("@lvl", lvl)
+            sqlqry = "select lvl,right(lvl,1) FROM board WHERE uid2 = @uid2 AND len(lvl) = len(@lvl)+1 AND CHARINDEX(@lvl,lvl) = 1 ORDER BY lvl DESC"
+            sqlcmd.CommandText = sqlqry
+            sqlcmd.Parameters.Clear()
+            sqlcmd.Parameters.AddWithValue("@uid2", uid2)
+            sqlcmd.Parameters.AddWithValue("@lvl", lvl)
 
-        reader = sqlcmd.ExecuteReader
-        Dim f As Boolean
-        f = reader.Read
+            reader = sqlcmd.ExecuteReader
+            Dim f As Boolean
+            f = reader.Read
 
-        If f = True Then
-            newlvl = Left(reader.GetValue(0), Len(reader.GetValue(0)) - 1) + Chr(Asc(reader.GetValue(1)) + 1)
-        Else
-            newlvl = lvl + "A"
-        End If
+            If f = True Then
+                newlvl = Left(reader.GetValue(0), Len(reader.GetValue(0)) - 1) + Chr(Asc(reader.GetValue(1)) + 1)
+            Else
+                newlvl = lvl + "A"
+            End If
 
-        reader.Close()
+            reader.Close()
 
-        Me.txtContents.Value = Replace(Me.txtContents.Value, vbCr, "<br>")
+            Me.txtContents.Value = Replace(Me.txtContents.Value, vbCr, "<br>")
 
-        sqlqry = "insert into board        (uid, uid2, lvl, name, password, email, subject, homepage, contents, signdate)       values        (@uid, @uid2, @lvl, @name, @password, @email, @subject, @homepage, @contents, @signdate)"
-        sqlcmd.CommandText = sqlqry
-        sqlcmd.Parameters.Clear()
-        sqlcmd.Parameters.AddWithValue("@uid", uid)
-        sqlcmd.Parameters.AddWithValue("@uid2", uid2)
-        sqlcmd.Parameters.AddWithValue("@lvl", newlvl)
-        sqlcmd.Parameters.AddWithValue("@name", Trim(txtName.Value))
-        sqlcmd.Parameters.AddWithValue("@password", Password.Hash(pswPassword.Value))
-        sqlcmd.Parameters.AddWithValue("@email", txtEmail.Value)
-        sqlcmd.Parameters.AddWithValue("@subject", txtSubject.Value)
-        sqlcmd.Parameters.AddWithValue("@homepage", txtHomepage.Value)
-        sqlcmd.Parameters.AddWithValue("@contents", txtContents.Value)
-        sqlcmd.Parameters.AddWithValue("@signdate", Format(Now, "yyyyMMdd HH:mm:ss"))
-        sqlcmd.ExecuteNonQuery()
-
-        connection.Close()
+            sqlqry = "insert into board        (uid, uid2, lvl, name, password, email, subject, homepage, contents, signdate)       values        (@uid, @uid2, @lvl, @name, @password, @email, @subject, @homepage, @contents, @signdate)"
+            sqlcmd.CommandText = sqlqry
+            sqlcmd.Parameters.Clear()
+            sqlcmd.Parameters.AddWithValue("@uid", uid)
+            sqlcmd.Parameters.AddWithValue("@uid2", uid2)
+            sqlcmd.Parameters.AddWithValue("@lvl", newlvl)
+            sqlcmd.Parameters.AddWithValue("@name", Trim(txtName.Value))
+            sqlcmd.Parameters.AddWithValue("@password", Password.Hash(pswPassword.Value))
+            sqlcmd.Parameters.AddWithValue("@email", txtEmail.Value)
+            sqlcmd.Parameters.AddWithValue("@subject", txtSubject.Value)
+            sqlcmd.Parameters.AddWithValue("@homepage", txtHomepage.Value)
+            sqlcmd.Parameters.AddWithValue("@contents", txtContents.Value)
+            sqlcmd.Parameters.AddWithValue("@signdate", Format(Now, "yyyyMMdd HH:mm:ss"))
+            sqlcmd.ExecuteNonQuery()
+        Finally
+            connection.Close()
+        End Try
 
         Response.Redirect("list.aspx")
 

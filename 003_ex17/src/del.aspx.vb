@@ -29,28 +29,31 @@ Public Class WebForm2
         objConn = New SqlClient.SqlConnection("Data Source=localhost;Integrated Security=SSPI;Initial Catalog=netboard")
         objConn.Open()
 
-        Dim objCmd As SqlClient.SqlCommand
+        Try
+            Dim objCmd As SqlClient.SqlCommand
 
-        objCmd = objConn.CreateCommand
+            objCmd = objConn.CreateCommand
 
-        Dim strSQL As String
-        strSQL = "select * from board where uid=@uid"
+            Dim strSQL As String
+            strSQL = "select * from board where uid=@uid"
 
-        With objCmd
-            .CommandText = strSQL
-            .Parameters.AddWithValue("@uid", Request("uid"))
-        End With
+            With objCmd
+                .CommandText = strSQL
+                .Parameters.AddWithValue("@uid", If(Request("uid"), ""))
+            End With
 
-        Dim manyRecord As SqlClient.SqlDataReader
+            Dim manyRecord As SqlClient.SqlDataReader
 
-        manyRecord = objCmd.ExecuteReader()
-        manyRecord.Read()
+            manyRecord = objCmd.ExecuteReader()
+            If Not manyRecord.Read() Then Response.Redirect("list.aspx")
 
-        lblSubject.InnerText = manyRecord.GetValue(6)
+            lblSubject.InnerText = manyRecord.GetValue(6)
 
 
-        manyRecord.Close()
-        objConn.Close()
+            manyRecord.Close()
+        Finally
+            objConn.Close()
+        End Try
 
     End Sub
 
@@ -63,53 +66,57 @@ Public Class WebForm2
         objConn = New SqlClient.SqlConnection("Data Source=localhost;Integrated Security=SSPI;Initial Catalog=netboard")
         objConn.Open()
 
-        objCmd = objConn.CreateCommand
+        Try
+            objCmd = objConn.CreateCommand
 
 
-        strSQL = "select password,uid2,lvl from board where uid=@uid"
+            strSQL = "select password,uid2,lvl from board where uid=@uid"
 
-        With objCmd
-            .CommandText = strSQL
-            .Parameters.AddWithValue("@uid", Request("uid"))
-        End With
+            With objCmd
+                .CommandText = strSQL
+                .Parameters.AddWithValue("@uid", Request("uid"))
+            End With
 
-        Dim manyRecord As SqlClient.SqlDataReader
+            Dim manyRecord As SqlClient.SqlDataReader
 
-        manyRecord = objCmd.ExecuteReader()
-        manyRecord.Read()
+            manyRecord = objCmd.ExecuteReader()
+            manyRecord.Read()
 
-        Dim strPassword As String, iGroup As Integer, strLevel As String
+            Dim strPassword As String, iGroup As Integer, strLevel As String
 
-        strPassword = manyRecord.GetValue(0)
-        iGroup = manyRecord.GetValue(1)
-        strLevel = manyRecord.GetValue(2)
-        manyRecord.Close()
+            strPassword = manyRecord.GetValue(0)
+            iGroup = manyRecord.GetValue(1)
+            strLevel = manyRecord.GetValue(2)
+            manyRecord.Close()
 
-        If (Password.Matches(pswPassword.Value, strPassword)) Then
-            strSQL = "select lvl FROM board WHERE uid2 = " & iGroup & " AND len(lvl) = len(@lvl)+1 AND CHARINDEX(@lvl,lvl) = 1 ORDER BY lvl DESC"
-            objCmd.CommandText = strSQL
-            objCmd.Parameters.AddWithValue("@lvl", strLevel)
-            manyRecord = objCmd.ExecuteReader
-
-
-            If (manyRecord.Read() = False) Then
-                manyRecord.Close()
-                strSQL = "delete from board where uid=@uid"
+            If (Password.Matches(pswPassword.Value, strPassword)) Then
+                strSQL = "select lvl FROM board WHERE uid2 = " & iGroup & " AND len(lvl) = len(@lvl)+1 AND CHARINDEX(@lvl,lvl) = 1 ORDER BY lvl DESC"
                 objCmd.CommandText = strSQL
-                objCmd.ExecuteNonQuery()
-                objConn.Close()
-                Response.Redirect("list.aspx")
+                objCmd.Parameters.AddWithValue("@lvl", strLevel)
+                manyRecord = objCmd.ExecuteReader
+
+
+                If (manyRecord.Read() = False) Then
+                    manyRecord.Close()
+                    strSQL = "delete from board where uid=@uid"
+                    objCmd.CommandText = strSQL
+                    objCmd.ExecuteNonQuery()
+                    objConn.Close()
+                    Response.Redirect("list.aspx")
+                Else
+                    manyRecord.Close()
+                    Response.Write("<script>alert('관련글을 먼저 삭제하셔야 삭제하실 수 있습니다.');history.go(-1);</script>")
+                    Response.End()
+                End If
+
             Else
-                manyRecord.Close()
-                Response.Write("<script>alert('관련글을 먼저 삭제하셔야 삭제하실 수 있습니다.');history.go(-1);</script>")
-                Response.End()
+
+                Response.Write("<script>alert('비밀번호가 일치하지 않습니다.');history.go(-1);</script>")
+
             End If
-
-        Else
-
-            Response.Write("<script>alert('비밀번호가 일치하지 않습니다.');history.go(-1);</script>")
-
-        End If
+        Finally
+            objConn.Close()
+        End Try
 
     End Sub
 End Class

@@ -34,32 +34,35 @@ Public Class WebForm4
         objConn = New SqlClient.SqlConnection("Data Source=localhost;Integrated Security=SSPI;Initial Catalog=netboard")
         objConn.Open()
 
-        Dim objCmd As SqlClient.SqlCommand
+        Try
+            Dim objCmd As SqlClient.SqlCommand
 
-        objCmd = objConn.CreateCommand
+            objCmd = objConn.CreateCommand
 
-        Dim strSQL As String
-        strSQL = "select * from board where uid=@uid"
+            Dim strSQL As String
+            strSQL = "select * from board where uid=@uid"
 
-        With objCmd
-            .CommandText = strSQL
-            .Parameters.AddWithValue("@uid", Request("uid"))
-        End With
+            With objCmd
+                .CommandText = strSQL
+                .Parameters.AddWithValue("@uid", If(Request("uid"), ""))
+            End With
 
-        Dim manyRecord As SqlClient.SqlDataReader
+            Dim manyRecord As SqlClient.SqlDataReader
 
-        manyRecord = objCmd.ExecuteReader()
-        manyRecord.Read()
+            manyRecord = objCmd.ExecuteReader()
+            If Not manyRecord.Read() Then Response.Redirect("list.aspx")
 
-        txtName.Value = manyRecord.GetValue(3)
-        txtEmail.Value = manyRecord.GetValue(5)
-        txtHomepage.Value = manyRecord.GetValue(7)
-        txtSubject.Value = manyRecord.GetValue(6)
-        txtContents.Value = Replace(manyRecord.GetValue(8), "<br>", ControlChars.Cr)
+            txtName.Value = manyRecord.GetValue(3)
+            txtEmail.Value = manyRecord.GetValue(5)
+            txtHomepage.Value = manyRecord.GetValue(7)
+            txtSubject.Value = manyRecord.GetValue(6)
+            txtContents.Value = Replace(manyRecord.GetValue(8), "<br>", ControlChars.Cr)
 
 
-        manyRecord.Close()
-        objConn.Close()
+            manyRecord.Close()
+        Finally
+            objConn.Close()
+        End Try
 
     End Sub
 
@@ -69,42 +72,46 @@ Public Class WebForm4
         objConn = New SqlClient.SqlConnection("Data Source=localhost;Integrated Security=SSPI;Initial Catalog=netboard")
         objConn.Open()
 
-        Dim objCmd As SqlClient.SqlCommand
-        objCmd = objConn.CreateCommand
+        Try
+            Dim objCmd As SqlClient.SqlCommand
+            objCmd = objConn.CreateCommand
 
 
-        Dim strSQL As String
-        strSQL = "select password from board where uid=@uid"
+            Dim strSQL As String
+            strSQL = "select password from board where uid=@uid"
 
-        With objCmd
-            .CommandText = strSQL
-            .Parameters.AddWithValue("@uid", Request("uid"))
-        End With
+            With objCmd
+                .CommandText = strSQL
+                .Parameters.AddWithValue("@uid", Request("uid"))
+            End With
 
-        Dim manyRecord As SqlClient.SqlDataReader
+            Dim manyRecord As SqlClient.SqlDataReader
 
-        manyRecord = objCmd.ExecuteReader()
-        manyRecord.Read()
+            manyRecord = objCmd.ExecuteReader()
+            manyRecord.Read()
 
-        Dim strPassword As String
+            Dim strPassword As String
 
-        strPassword = manyRecord.GetValue(0)
-        manyRecord.Close()
-        If (Password.Matches(pswPassword.Value, strPassword)) Then
-            strSQL = "update board set name = @name, email = @email, subject = @subject, homepage = @homepage, contents = @contents where uid=@uid"
-            objCmd.CommandText = strSQL
-            objCmd.Parameters.AddWithValue("@name", If(Request("txtName"), ""))
-            objCmd.Parameters.AddWithValue("@email", If(Request("txtEmail"), ""))
-            objCmd.Parameters.AddWithValue("@subject", If(Request("txtSubject"), ""))
-            objCmd.Parameters.AddWithValue("@homepage", If(Request("txtHomepage"), ""))
-            objCmd.Parameters.AddWithValue("@contents", If(Replace(Request("txtContents"), ControlChars.Cr, "<br>"), ""))
-            objCmd.ExecuteNonQuery()
+            strPassword = manyRecord.GetValue(0)
+            manyRecord.Close()
+            If (Password.Matches(pswPassword.Value, strPassword)) Then
+                strSQL = "update board set name = @name, email = @email, subject = @subject, homepage = @homepage, contents = @contents where uid=@uid"
+                objCmd.CommandText = strSQL
+                objCmd.Parameters.AddWithValue("@name", If(Request("txtName"), ""))
+                objCmd.Parameters.AddWithValue("@email", If(Request("txtEmail"), ""))
+                objCmd.Parameters.AddWithValue("@subject", If(Request("txtSubject"), ""))
+                objCmd.Parameters.AddWithValue("@homepage", If(Request("txtHomepage"), ""))
+                objCmd.Parameters.AddWithValue("@contents", If(Replace(Request("txtContents"), ControlChars.Cr, "<br>"), ""))
+                objCmd.ExecuteNonQuery()
 
+                objConn.Close()
+                Response.Redirect("list.aspx")
+            Else
+                Response.Write("<script>alert('비밀번호가 일치하지 않습니다.');history.go(-1);</script>")
+            End If
+        Finally
             objConn.Close()
-            Response.Redirect("list.aspx")
-        Else
-            Response.Write("<script>alert('비밀번호가 일치하지 않습니다.');history.go(-1);</script>")
-        End If
+        End Try
     End Sub
 
 End Class

@@ -28,54 +28,56 @@ Public Class WebForm5
         con = New SqlConnection
         con = New SqlConnection("data source=board-db.example;initial catalog=netboard;persist security info=False;user id=sa;workstation id=board-db.example;packet size=4096")
         con.Open()
-        cmd = con.CreateCommand
+        Try
+            cmd = con.CreateCommand
 
-        sql = "select count(*) as count from board"
-        cmd.CommandText = sql
-        read = cmd.ExecuteReader()
+            sql = "select count(*) as count from board"
+            cmd.CommandText = sql
+            read = cmd.ExecuteReader()
 
-        If read.Read = True Then
-            If read.GetValue(0) <> 0 Then
-                read.Close()
-                sql = "select max(uid) from board "
-                cmd.CommandText = sql
-                read = cmd.ExecuteReader()
-                read.Read()
-                new_uid = read.GetValue(0)
-                read.Close()
+            If read.Read = True Then
+                If read.GetValue(0) <> 0 Then
+                    read.Close()
+                    sql = "select max(uid) from board "
+                    cmd.CommandText = sql
+                    read = cmd.ExecuteReader()
+                    read.Read()
+                    new_uid = read.GetValue(0)
+                    read.Close()
 
-                sql = "select max(uid2) from board  "
-                cmd.CommandText = sql
-                read = cmd.ExecuteReader()
-                read.Read()
-                new_uid2 = read.GetValue(0)
+                    sql = "select max(uid2) from board  "
+                    cmd.CommandText = sql
+                    read = cmd.ExecuteReader()
+                    read.Read()
+                    new_uid2 = read.GetValue(0)
+                End If
             End If
-        End If
-        new_uid = new_uid + 1
-        new_uid2 = new_uid2 + 1
-        read.Close()
+            new_uid = new_uid + 1
+            new_uid2 = new_uid2 + 1
+            read.Close()
 
-        '게시물의 내용에서 "\r" -> "<br> no need to use "\n
-        txtContents.Value = Replace(txtContents.Value, Chr(13), "<br>")
+            '게시물의 내용에서 "\r" -> "<br> no need to use "\n
+            txtContents.Value = Replace(txtContents.Value, Chr(13), "<br>")
 
-        '게시물의 글번호와 그룹번호를 결정하여 insert시키는 부분
-        sql = "insert into board        (uid, uid2, lvl, name, password, email, subject, homepage, contents, signdate)       values        (@uid, @uid2, 'A', @name, @password, @email, @subject, @homepage, @contents, @signdate)"
+            '게시물의 글번호와 그룹번호를 결정하여 insert시키는 부분
+            sql = "insert into board        (uid, uid2, lvl, name, password, email, subject, homepage, contents, signdate)       values        (@uid, @uid2, 'A', @name, @password, @email, @subject, @homepage, @contents, @signdate)"
 
-        cmd.CommandText = sql
-        cmd.Parameters.AddWithValue("@uid", new_uid.ToString)
-        cmd.Parameters.AddWithValue("@uid2", new_uid2.ToString)
-        cmd.Parameters.AddWithValue("@name", Trim(txtName.Value))
-        cmd.Parameters.AddWithValue("@password", Password.Hash(pswPassword.Value))
-        cmd.Parameters.AddWithValue("@email", txtEmail.Value)
-        cmd.Parameters.AddWithValue("@subject", txtSubject.Value)
-        cmd.Parameters.AddWithValue("@homepage", txtHomepage.Value)
-        cmd.Parameters.AddWithValue("@contents", If(txtContents.Value, String.Empty))
-        cmd.Parameters.AddWithValue("@signdate", Format(Now, "yyyyMMdd HH:mm:ss"))
-        cmd.ExecuteNonQuery()
-        '게시물의 글번호와 그룹을 결정하는 부분-끝
-
-        '게시물을 닫아준다.
-        con.Close()
+            cmd.CommandText = sql
+            cmd.Parameters.AddWithValue("@uid", new_uid.ToString)
+            cmd.Parameters.AddWithValue("@uid2", new_uid2.ToString)
+            cmd.Parameters.AddWithValue("@name", Trim(txtName.Value))
+            cmd.Parameters.AddWithValue("@password", Password.Hash(pswPassword.Value))
+            cmd.Parameters.AddWithValue("@email", txtEmail.Value)
+            cmd.Parameters.AddWithValue("@subject", txtSubject.Value)
+            cmd.Parameters.AddWithValue("@homepage", txtHomepage.Value)
+            cmd.Parameters.AddWithValue("@contents", If(txtContents.Value, String.Empty))
+            cmd.Parameters.AddWithValue("@signdate", Format(Now, "yyyyMMdd HH:mm:ss"))
+            cmd.ExecuteNonQuery()
+            '게시물의 글번호와 그룹을 결정하는 부분-끝
+        Finally
+            '게시물을 닫아준다.
+            con.Close()
+        End Try
         Response.Redirect("list.aspx")
 
     End Sub

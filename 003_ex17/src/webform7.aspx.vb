@@ -27,27 +27,29 @@ Public Class WebForm7
 
         con = New SqlConnection("Data Source=localhost;Integrated Security=SSPI;Initial Catalog=netboard")
         con.Open()
-        cmd = con.CreateCommand
+        Try
+            cmd = con.CreateCommand
 
-        sql = "select * from board where uid = @uid"
-        cmd.CommandText = sql
-        cmd.Parameters.AddWithValue("@uid", Request.Item("uid"))
-        read = cmd.ExecuteReader()
+            sql = "select * from board where uid = @uid"
+            cmd.CommandText = sql
+            cmd.Parameters.AddWithValue("@uid", If(Request.Item("uid"), ""))
+            read = cmd.ExecuteReader()
 
-        read.Read()
-        lblName.InnerText = read.GetValue(3)
-        lblEmail.InnerText = read.GetValue(5)
-        lblHomepage.InnerText = read.GetValue(7)
-        lblSubject.InnerText = read.GetValue(6)
-        lblContents.InnerHtml = Replace(Server.HtmlEncode(Convert.ToString(read.GetValue(8))), "&lt;br&gt;", "<br>")
-        read.Close()
+            If Not read.Read() Then Response.Redirect("list.aspx")
+            lblName.InnerText = read.GetValue(3)
+            lblEmail.InnerText = read.GetValue(5)
+            lblHomepage.InnerText = read.GetValue(7)
+            lblSubject.InnerText = read.GetValue(6)
+            lblContents.InnerHtml = Replace(Server.HtmlEncode(Convert.ToString(read.GetValue(8))), "&lt;br&gt;", "<br>")
+            read.Close()
 
-        '조회수(readcount)증가
-        sql = "update board set readcount = readcount+1 where uid=@uid"
-        cmd.CommandText = sql
-        cmd.ExecuteNonQuery()
-
-        con.Close()
+            '조회수(readcount)증가
+            sql = "update board set readcount = readcount+1 where uid=@uid"
+            cmd.CommandText = sql
+            cmd.ExecuteNonQuery()
+        Finally
+            con.Close()
+        End Try
     End Sub
 
     Private Sub ImageButton2_Click(ByVal sender As System.Object, ByVal e As System.Web.UI.ImageClickEventArgs) Handles ImageButton2.Click

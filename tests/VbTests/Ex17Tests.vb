@@ -109,6 +109,9 @@ Public Class Ex17Tests
         Assert.Equal("-> write.aspx", Click("webform7.aspx?uid=" & uid, "ImageButton3"))
         Assert.Equal("-> modify.aspx?uid=" & uid, Click("webform7.aspx?uid=" & uid, "ImageButton4"))
         Assert.Equal("-> delete.aspx?uid=" & uid, Click("webform7.aspx?uid=" & uid, "ImageButton5"))
+        ' A post that isn't there, or no uid at all, leads back to the list.
+        Assert.Equal("-> list.aspx", Send("webform7.aspx?uid=0"))
+        Assert.Equal("-> list.aspx", Send("webform7.aspx"))
     End Sub
 
     <Fact>
@@ -127,6 +130,7 @@ Public Class Ex17Tests
         Assert.Contains("홍길동님의 글입니다." & vbLf & vbCr & ":한 줄" & vbCr & vbLf & ":두 줄</textarea>", form)
         Dim aa = Post(Nothing, thread), ab = Post(Nothing, thread), aaa = Post(Nothing, aa)
         Assert.Contains("value=""[RE] 답변" & Tag & """", Send("reply.aspx?uid=" & aa))
+        Assert.Equal("-> list.aspx", Send("reply.aspx?uid=0"))
         ' A reply's password, like a new post's, is not stored as its text.
         Assert.NotEqual("pw", Stored(aa))
         ' A, AA, AAA, AB: each reply after its parent, indented by its depth
@@ -141,6 +145,7 @@ Public Class Ex17Tests
     Public Sub ModifyChangesThePostOnlyWithItsPassword()
         Dim uid = Post("수정")
         Assert.NotEqual("pw", Stored(uid))
+        Assert.Equal("-> list.aspx", Send("modify.aspx?uid=0"))
         Dim form = Send("modify.aspx?uid=" & uid)
         For Each s In {"value=""홍길동""", "value=""a@b.c""", "value=""http://h""", "value=""수정" & Tag & """", ">본문</textarea>"}
             Assert.Contains(s, form)
@@ -159,6 +164,7 @@ Public Class Ex17Tests
         Dim thread = Post("삭제"), reply = Post(Nothing, Post("삭제"))
         Dim uids = Function() Rows().Select(Function(r) r(0)).ToList()
         Assert.Contains("<span id=""lblSubject"">[RE] 삭제" & Tag & "</span>", Send("delete.aspx?uid=" & reply))
+        Assert.Equal("-> list.aspx", Send("delete.aspx?uid=0"))
         Assert.Contains("alert('관련글을 먼저 삭제하셔야 삭제하실 수 있습니다.')", Click("delete.aspx?uid=" & reply - 1, "imbWrite", "pswPassword=pw"))
         Assert.Contains("alert('비밀번호가 일치하지 않습니다.')", Click("delete.aspx?uid=" & reply, "imbWrite", "pswPassword=xx"))
         Assert.Contains(reply, uids())
