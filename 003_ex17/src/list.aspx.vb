@@ -36,7 +36,7 @@ Public Class WebForm1
         If Request("page") = "" Then
             ipage = 1
         Else
-            ipage = Request("page")
+            If Not Integer.TryParse(Request("page"), ipage) Then ipage = 1
         End If
         objConn = SqlConnection1
         objConn.Open()

@@ -46,7 +46,7 @@ Public Class WebForm7
             '조회수(readcount)증가
             sql = "update board set readcount = readcount+1 where uid=@uid"
             cmd.CommandText = sql
-            cmd.ExecuteNonQuery()
+            If Not IsPostBack Then cmd.ExecuteNonQuery()
         Finally
             con.Close()
         End Try
