@@ -4,8 +4,8 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Holds up to 100 rows (0 to 99) of five columns each: uid, name, address, age and phone. iall
-    ''' is the number of rows loaded.
+    ''' Holds the rows of five columns each: uid, name, address, age and phone. Exeread_db sizes it
+    ''' to the table before it reads; iall is the number of rows loaded.
     ''' </summary>
     Public nvalues(99, 4) As String, iall As Integer
     ''' <summary>
@@ -58,19 +58,25 @@ Partial Public Class Form1
         Dim sqldata As SqlDataReader
         Dim ua As Integer, ub As Integer
         sqlcmd = sqlcon.CreateCommand()
+        sqlcmd.CommandText = "SELECT count(*) FROM person"
+        ReDim nvalues(sqlcmd.ExecuteScalar() - 1, 4)
         sqlcmd.CommandText = "SELECT * FROM person"
         sqldata = sqlcmd.ExecuteReader()
         ua = 0
         iall = 0
-        Do While sqldata.Read()
-            nvalues(iall, 0) = sqldata.GetValue(0)
-            nvalues(iall, 1) = Trim(sqldata.GetValue(1))
-            nvalues(iall, 2) = Trim(sqldata.GetValue(2))
-            nvalues(iall, 3) = sqldata.GetValue(3)
-            nvalues(iall, 4) = Trim(sqldata.GetValue(4))
-            iall += 1
-        Loop
-        sqldata.Close()
+        ' The reader is closed even when a row can't be read, so the shared connection stays usable.
+        Try
+            Do While sqldata.Read()
+                nvalues(iall, 0) = sqldata.GetValue(0)
+                nvalues(iall, 1) = Trim(sqldata.GetValue(1))
+                nvalues(iall, 2) = Trim(sqldata.GetValue(2))
+                nvalues(iall, 3) = sqldata.GetValue(3)
+                nvalues(iall, 4) = Trim(sqldata.GetValue(4))
+                iall += 1
+            Loop
+        Finally
+            sqldata.Close()
+        End Try
         ' A reload always returns the view to the first row.
         icurposition = 0
         Setnvalues(0)
@@ -161,8 +167,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Shows rows istart to istart+4. Collection items start at 1, so ip runs from 1 to 25; with
-    ''' istart = 3, row 3 column 0 goes to item 1 (txtuid). Unfilled rows compare equal to "" and
-    ''' clear their box.
+    ''' istart = 3, row 3 column 0 goes to item 1 (txtuid). Rows past the end of nvalues, and
+    ''' unfilled ones, clear their box.
     ''' </summary>
     Private Sub Setnvalues(ByVal istart As Integer)
         Dim ip As Integer
@@ -171,7 +177,7 @@ Partial Public Class Form1
         For ii = istart To istart + 4
             For jj = 0 To 4
                 ip += 1
-                If nvalues(ii, jj) <> "" Then
+                If ii <= UBound(nvalues) AndAlso nvalues(ii, jj) <> "" Then
                     clltxtbox.Item(ip).text = nvalues(ii, jj)
                 Else
                     clltxtbox.Item(ip).text = ""

@@ -75,7 +75,7 @@ Public Class NetaddressTests
 
     ' Moves the window down until the last loaded row is on top.
     Private Sub ToEnd()
-        For i As Integer = 1 To rows + 2
+        For i As Integer = 1 To CInt(Db("SELECT count(*) FROM person")) + 2
             Click("btnback")
         Next
     End Sub
@@ -106,6 +106,23 @@ Public Class NetaddressTests
         Assert.Equal({"", "", "", "", ""}, Row(1))
         Click("btnforward")
         Assert.Equal(CStr(rows - 1), Row(0)(0))
+        ' More than a hundred rows load too, and the last one can be brought to the top.
+        For uid As Integer = rows + 1 To 105
+            Db("INSERT INTO person (uid, name, address, age, phone) VALUES(@n, 'x', 'x', 1, 'x')", uid)
+        Next
+        Click("btnRead")
+        ToEnd()
+        Assert.Equal({"105", "x", "x", "1", "x"}, Row(0))
+        Assert.Equal({"", "", "", "", ""}, Row(4))
+    End Sub
+
+    <Fact>
+    Public Sub ARowThatCantBeReadLeavesTheConnectionUsable()
+        Db("INSERT INTO person (uid, name, address, age, phone) VALUES(@n, NULL, NULL, NULL, NULL)", rows + 1)
+        Record.Exception(Sub() Click("btnRead"))
+        Db("DELETE FROM person WHERE uid > @n", rows)
+        Click("btnRead")
+        Assert.Equal("1", Row(0)(0))
     End Sub
 
     <Fact>
