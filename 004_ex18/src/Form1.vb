@@ -81,10 +81,13 @@ Partial Public Class Form1
     Private Sub Init_Game()
         ' Static keeps the pictures from being added to cllcharacter again when a game restarts.
         Static bIsStart As Boolean = True
+        ' End_Game sets iMe to -1: a new game gives this player back the number it had.
+        Static iPlayer As Integer
+        If sGame.iMe = -1 Then sGame.iMe = iPlayer Else iPlayer = sGame.iMe
 
         If bIsStart = True Then
             ' 처음에만 가르킨다
-            sGame.iCurUser = 1
+            sGame.iCurUser = 0
             With cllcharacter
                 .Add(piccharacter1)
                 .Add(piccharacter2)
@@ -130,7 +133,7 @@ Partial Public Class Form1
 
     Private Sub End_Game()
         sGame.iMe = -1
-        sGame.bIsGaming = True
+        sGame.bIsGaming = False
         sGame.iOrder = -1
 
         Dim i As Integer = 0
@@ -410,7 +413,9 @@ Partial Public Class Form1
                 If sckRecv.qque.Count <> 0 Then
                     ' 크라이언트 한테서 받은 메세지굴림 주사위로 껀수를 디큐
                     strbuff = sckRecv.qque.Dequeue
-                    Invoke(New ActionDieHandler(AddressOf ActionDie), New Object() {CInt(strbuff)})
+                    ' Only a roll (a whole number) moves a piece; other text is passed on as it is.
+                    Dim iMove As Integer
+                    If Integer.TryParse(strbuff, iMove) Then Invoke(New ActionDieHandler(AddressOf ActionDie), New Object() {iMove})
                     ' 서버는 받은 주사위로 액션
                     ' 주사위를 다시 자기 자신을 포함한 클라이언트 한테 보냄
                     sckServer.Send(strbuff)
@@ -436,8 +441,9 @@ Partial Public Class Form1
                     bIsFirst = False
                 Else
                     Dim strbuff As String = sckClient.qque.Dequeue
-                    If String.Compare(strbuff, "") <> 0 Then
-                        Invoke(New ActionDieHandler(AddressOf ActionDie), New Object() {CInt(strbuff)})
+                    Dim iMove As Integer
+                    If Integer.TryParse(strbuff, iMove) Then
+                        Invoke(New ActionDieHandler(AddressOf ActionDie), New Object() {iMove})
                     End If
                     strbuff = ""
 
@@ -499,7 +505,7 @@ Public Class CMySckClient
 
     Public Sub New(ByVal sckSocket As Socket)
         sckClient = sckSocket
-        qque = New Queue
+        qque = Queue.Synchronized(New Queue)
         RecvThread = New Thread(AddressOf Recv)
         RecvThread.IsBackground = True
         RecvThread.Start()
@@ -518,6 +524,8 @@ Public Class CMySckClient
             ' conversion. Bytes from a longer earlier message therefore never show up in a shorter
             ' one.
             Dim iLen As Integer = sckClient.Receive(barrBuff, 1024, 0)
+            ' 0 bytes: the connection is closed, and nothing more will come.
+            If iLen = 0 Then Exit Do
 
             ' 수신메세지를 스트링 변환
             strBuff = New String(System.Text.Encoding.ASCII.GetChars(barrBuff, 0, iLen))
@@ -545,6 +553,7 @@ Public Class CMySckClient
     Public Sub Close()
         '소켓종료
         sckClient.Shutdown(SocketShutdown.Both)
+        sckClient.Close()
     End Sub
     Public Sub SetParent(ByRef ObjectParent As Object)
         objParent = ObjectParent

@@ -89,10 +89,40 @@ Public Class Ex18Tests
         Dim server As Form1 = Started("btnServerStart")
         Dim client1 As Form1 = Started("btnClientStart")
         WaitFor(Function() client1.txtmsg.Text <> "")
+        ' Each copy of the program has its own sGame; in this one process client1's game setup
+        ' also set the server's count back, so it is put back as the server left it.
+        Form1.sGame.iCurUser = 1
         Dim client2 As Form1 = Started("btnClientStart")
         WaitFor(Function() client2.txtmsg.Text <> "")
         Assert.Equal("1", client1.txtmsg.Text)
         Assert.Equal("2", client2.txtmsg.Text)
+    End Sub
+
+    <Fact>
+    Public Sub PlayersWhoJoinAfterTheServerStartsTheGameAreNumberedOneAndTwo()
+        Form1.sGame = New GAME()
+        Dim server As Form1 = Started("btnServerStart")
+        Find(Of Button)(server, "btnstart").PerformClick()
+        For Each n As String In {"1", "2"}
+            Dim p As New CMySckClient("127.0.0.1", CMySckClient.iServerPort)
+            used.Add(p)
+            WaitFor(Function() p.qque.Count > 0)
+            Assert.Equal(n, p.qque.Dequeue())
+        Next
+    End Sub
+
+    ' A player who leaves closes the connection: the server's thread that received from it ends.
+    <Fact>
+    Public Sub TheReceivingThreadEndsWhenItsPlayerLeaves()
+        Form1.sGame = New GAME()
+        Dim server As New CMySckServer()
+        used.Add(server)
+        Using leaving As New TcpClient("127.0.0.1", CMySckClient.iServerPort)
+            leaving.GetStream().Read(New Byte(9) {}, 0, 10)
+        End Using
+        WaitFor(Function() server.cllSocket.Count > 0)
+        Dim recv As Thread = CType(GetType(CMySckClient).GetField("RecvThread", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(server.cllSocket(1)), Thread)
+        Assert.True(recv.Join(5000))
     End Sub
 
     ' The server rolls, then each joined player rolls through the socket; every roll is sent to
@@ -147,11 +177,19 @@ Public Class Ex18Tests
         Form1.sGame = New GAME()
         Dim server As Form1 = Started("btnServerStart")
         Dim p1 As CMySckClient = Peer()
+        Dim client As Form1 = Started("btnClientStart")
+        WaitFor(Function() client.txtmsg.Text <> "")
         server.txtmsg.Text = "hello"
         GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(server.txtmsg, {New KeyPressEventArgs(ChrW(13))})
         WaitFor(Function() p1.qque.Count > 0)
         Assert.Equal("hello", p1.qque.Dequeue())
         Assert.Equal("", server.txtmsg.Text)
+        ' Text that isn't a roll moves no piece: the server passes it on and the players skip it.
+        p1.Send("hi")
+        WaitFor(Function() p1.qque.Count > 0)
+        Assert.Equal("hi", p1.qque.Dequeue())
+        Thread.Sleep(300)
+        Assert.Equal({"", ""}, {Find(Of TextBox)(server, "txtdie").Text, Find(Of TextBox)(client, "txtdie").Text})
     End Sub
 
     ' Player 1 stands on a square and rolls; returns the message boxes and the square it ends on.
@@ -181,6 +219,10 @@ Public Class Ex18Tests
         WaitFor(Function() p1.qque.Count > 0)
         p1.qque.Dequeue()
         start.PerformClick()
+        ' In the new game the server's player rolls again.
+        MessageBoxes.Shown(AddressOf Find(Of Button)(server, "btnrundie").PerformClick)
+        WaitFor(Function() p1.qque.Count > 0)
+        Assert.InRange(CInt(p1.qque.Dequeue()), 1, 6)
         Assert.Equal({"뒤로 간다", "3"}, Move(server, p1, 0, 5))
         Assert.Equal({"앞으로 간다", "16"}, Move(server, p1, 10, 4))
         Assert.Equal({"앞으로 간다", "출발지로 간다", "0"}, Move(server, p1, 3, 6))
