@@ -60,7 +60,7 @@ Public Class Form1
 
     Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
-        If MyThread.ThreadState = Threading.ThreadState.Suspended Then  '일시 정지 상태에서
+        If MyThread.IsAlive Then  '돌고 있거나 일시 정지 상태에서
             MyThread.Abort()                           '스레드를 강제로 종료한다.
         End If
 

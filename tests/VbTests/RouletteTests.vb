@@ -25,7 +25,10 @@ Public Class RouletteTests
             Assert.Equal({"현재의 당첨금액은 " & total & "입니다."}, texts)
             Assert.Equal("누르세요", button.Text)
         Next
+        ' Closing while the roulette turns ends its thread.
+        button.PerformClick()
         form.Close()
+        Assert.True(CType(GetType(Roulette.Form1).GetField("MyThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form), Threading.Thread).Join(5000))
     End Sub
 
 End Class
