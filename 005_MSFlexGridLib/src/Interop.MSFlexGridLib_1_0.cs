@@ -94,8 +94,9 @@ namespace MSFlexGridLib
 			try
 			{
 				// Count is taken before the loop and is not re-read after RemoveAt. This is why
-				// the loop must end with break right after a removal.
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				// the loop must end with break right after a removal. With no sink yet, or none
+				// left, there is no list and nothing to remove.
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -162,7 +163,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -216,7 +217,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -268,7 +269,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -320,7 +321,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -372,7 +373,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -425,7 +426,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -477,7 +478,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -529,7 +530,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -581,7 +582,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -633,7 +634,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -685,7 +686,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -737,7 +738,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -790,7 +791,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -842,7 +843,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -894,7 +895,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -946,7 +947,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -998,7 +999,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -1050,7 +1051,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];
@@ -1102,7 +1103,7 @@ namespace MSFlexGridLib
 			System.Threading.Monitor.Enter(this);
 			try
 			{
-				int count = m_aDMSFlexGridEventsHelpers.Count;
+				int count = (m_aDMSFlexGridEventsHelpers == null) ? 0 : m_aDMSFlexGridEventsHelpers.Count;
 				for (int index = 0; index < count; ++index)
 				{
 					MSFlexGridLib.DMSFlexGridEvents_SinkHelper sh = (MSFlexGridLib.DMSFlexGridEvents_SinkHelper) m_aDMSFlexGridEventsHelpers[index];

@@ -45,6 +45,8 @@ public class FlexGridTests
         int clicks = 0, doubleClicks = 0;
         DMSFlexGridEvents_ClickEventHandler click = () => clicks++;
         DMSFlexGridEvents_DblClickEventHandler doubleClick = () => doubleClicks++;
+        // Removing a handler that was never added changes nothing, before any add too.
+        control.remove_Click(click);
         control.add_DblClick(doubleClick);
         control.add_Click(click);
         control.remove_Click(click);
@@ -53,6 +55,7 @@ public class FlexGridTests
         Assert.Equal(0, clicks);
         Assert.Equal(1, doubleClicks);
         // Removing the last handler lets go of the connection point; the next add finds it again.
+        control.remove_DblClick(doubleClick);
         control.remove_DblClick(doubleClick);
         control.add_Click(click);
         control.Raise(s => { s.Click(); s.DblClick(); });
