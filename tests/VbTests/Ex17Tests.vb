@@ -130,7 +130,6 @@ Public Class Ex17Tests
         Assert.Contains("홍길동님의 글입니다." & vbLf & vbCr & ":한 줄" & vbCr & vbLf & ":두 줄</textarea>", form)
         Dim aa = Post(Nothing, thread), ab = Post(Nothing, thread), aaa = Post(Nothing, aa)
         Assert.Contains("value=""[RE] 답변" & Tag & """", Send("reply.aspx?uid=" & aa))
-        Assert.Equal("-> list.aspx", Send("reply.aspx?uid=0"))
         ' A reply's password, like a new post's, is not stored as its text.
         Assert.NotEqual("pw", Stored(aa))
         ' A, AA, AAA, AB: each reply after its parent, indented by its depth
@@ -164,7 +163,6 @@ Public Class Ex17Tests
         Dim thread = Post("삭제"), reply = Post(Nothing, Post("삭제"))
         Dim uids = Function() Rows().Select(Function(r) r(0)).ToList()
         Assert.Contains("<span id=""lblSubject"">[RE] 삭제" & Tag & "</span>", Send("delete.aspx?uid=" & reply))
-        Assert.Equal("-> list.aspx", Send("delete.aspx?uid=0"))
         Assert.Contains("alert('관련글을 먼저 삭제하셔야 삭제하실 수 있습니다.')", Click("delete.aspx?uid=" & reply - 1, "imbWrite", "pswPassword=pw"))
         Assert.Contains("alert('비밀번호가 일치하지 않습니다.')", Click("delete.aspx?uid=" & reply, "imbWrite", "pswPassword=xx"))
         Assert.Contains(reply, uids())

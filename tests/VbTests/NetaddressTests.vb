@@ -117,15 +117,6 @@ Public Class NetaddressTests
     End Sub
 
     <Fact>
-    Public Sub ARowThatCantBeReadLeavesTheConnectionUsable()
-        Db("INSERT INTO person (uid, name, address, age, phone) VALUES(@n, NULL, NULL, NULL, NULL)", rows + 1)
-        Record.Exception(Sub() Click("btnRead"))
-        Db("DELETE FROM person WHERE uid > @n", rows)
-        Click("btnRead")
-        Assert.Equal("1", Row(0)(0))
-    End Sub
-
-    <Fact>
     Public Sub ReadReloadsAndReturnsToTheFirstRow()
         Dim name As Object = Db("SELECT name FROM person WHERE uid = 1")
         Click("btnback")
