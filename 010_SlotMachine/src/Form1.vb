@@ -42,7 +42,7 @@ Public Class Form1
             ' other combination does nothing on click.
             Case Threading.ThreadState.Suspended, Threading.ThreadState.SuspendRequested, Threading.ThreadState.WaitSleepJoin Or Threading.ThreadState.SuspendRequested
                 sSlot.bStop = False
-                tThread.[Resume]()
+                tThread.Resume()
                 sender.text = "정지"
             ' A running slot waits (WaitSleepJoin) while this thread sets its label. Stopping sets the
             ' slot's flag, and the slot suspends itself once its label is set: a suspend from here
