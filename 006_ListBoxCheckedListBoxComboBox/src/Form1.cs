@@ -12,14 +12,10 @@ namespace ListBoxCheckedListBoxComboBox {
 				return _ListBox1;
 			}
 			// MethodImplOptions.Synchronized locks on the instance, so concurrent assignments to
-			// ListBox1 run one at a time; the empty null checks around the store do nothing.
+			// ListBox1 run one at a time.
 			[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
 			set {
-				if ((_ListBox1 != null)) {
-				}
 				_ListBox1 = value;
-				if ((_ListBox1 != null)) {
-				}
 			}
 		}
 		internal virtual  System.Windows.Forms.ComboBox ComboBox1 {
@@ -28,21 +24,13 @@ namespace ListBoxCheckedListBoxComboBox {
 			}
 			[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
 			set {
-				if ((_ComboBox1 != null)) {
-				}
 				_ComboBox1 = value;
-				if ((_ComboBox1 != null)) {
-				}
 			}
 		}
 		internal virtual  System.Windows.Forms.CheckedListBox CheckedListBox1 {
 			[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
 			set {
-				if ((_CheckedListBox1 != null)) {
-				}
 				_CheckedListBox1 = value;
-				if ((_CheckedListBox1 != null)) {
-				}
 			}
 			get {
 				return _CheckedListBox1;
