@@ -30,11 +30,9 @@ namespace MSFlexGridLib
 			// The cast goes through COM, so the object behind this wrapper must expose a
 			// connection point container for the lookup to work.
 			System.Runtime.InteropServices.UCOMIConnectionPointContainer connectionPointContainer = (System.Runtime.InteropServices.UCOMIConnectionPointContainer) this;
-			// Interface identifier of the control's outgoing event interface, in the byte order
-			// System.Guid expects. It must match the interface the sink helper implements, or the
-			// control will not call the sink.
-			System.Guid connectionPointGuid = new System.Guid(new byte[]{
-			224, 2, 150, 96, 27, 83, 207, 17, 145, 246, 194, 134, 60, 56, 94, 48});
+			// Interface identifier of the control's outgoing event interface, the one the sink
+			// helper implements; the control calls only sinks of that interface.
+			System.Guid connectionPointGuid = typeof(MSFlexGridLib.DMSFlexGridEvents).GUID;
 			// The connection point comes back through an out parameter and is stored only after
 			// the call returns, so a failing lookup leaves the field unchanged.
 			connectionPointContainer.FindConnectionPoint(ref connectionPointGuid, out connectionPoint);
