@@ -1703,19 +1703,19 @@ namespace AxMSFlexGridLib
 		}
 
 		/// <summary>
-		/// Moves the column at index to position param0; there is no matching getter.
+		/// Moves the column at index to position colPosition; there is no matching getter.
 		/// </summary>
-		public virtual void set_ColPosition(int index, int param0)
+		public virtual void set_ColPosition(int index, int colPosition)
 		{
-			ocx.set_ColPosition(index, param0);
+			ocx.set_ColPosition(index, colPosition);
 		}
 
 		/// <summary>
-		/// Moves the row at index to position param0; there is no matching getter.
+		/// Moves the row at index to position rowPosition; there is no matching getter.
 		/// </summary>
-		public virtual void set_RowPosition(int index, int param0)
+		public virtual void set_RowPosition(int index, int rowPosition)
 		{
-			ocx.set_RowPosition(index, param0);
+			ocx.set_RowPosition(index, rowPosition);
 		}
 
 		public virtual void set_MergeCol(int index, bool mergeCol)

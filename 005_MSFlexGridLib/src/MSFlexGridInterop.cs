@@ -372,8 +372,8 @@ namespace MSFlexGridLib
 		int get_ColData(int index);
 		void set_RowData(int index, int rowData);
 		int get_RowData(int index);
-		void set_ColPosition(int index, int param0);
-		void set_RowPosition(int index, int param0);
+		void set_ColPosition(int index, int colPosition);
+		void set_RowPosition(int index, int rowPosition);
 		void set_MergeCol(int index, bool mergeCol);
 		bool get_MergeCol(int index);
 		void set_MergeRow(int index, bool mergeRow);
