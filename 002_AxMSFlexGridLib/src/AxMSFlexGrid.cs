@@ -273,7 +273,7 @@ namespace AxMSFlexGridLib
 			{
 				// The base Control is written first, so the value is kept even when the control
 				// does not exist yet.
-				base.Text = (string)value;
+				base.Text = value;
 				// Without a control there is nothing to forward to; only the base value changes.
 				if (ocx != null)
 				{
@@ -444,7 +444,7 @@ namespace AxMSFlexGridLib
 				if (ocx != null && PropsValid())
 				{
 					// Converts the control's IFontDisp into a System.Drawing.Font through AxHost.
-					return (Font)GetFontFromIFont(ocx.Font);
+					return GetFontFromIFont(ocx.Font);
 				}
 				else
 				{
@@ -1090,7 +1090,7 @@ namespace AxMSFlexGridLib
 			get
 			{
 				// Converts the control's IPictureDisp back into an Image through AxHost.
-				return (Image)GetPictureFromIPicture(ocx.MouseIcon);
+				return GetPictureFromIPicture(ocx.MouseIcon);
 			}
 		}
 
@@ -1119,7 +1119,7 @@ namespace AxMSFlexGridLib
 			get
 			{
 				// Converts the control's IPictureDisp into an Image through AxHost.
-				return (Image)GetPictureFromIPicture(ocx.Picture);
+				return GetPictureFromIPicture(ocx.Picture);
 			}
 		}
 
@@ -1130,7 +1130,7 @@ namespace AxMSFlexGridLib
 		{
 			get
 			{
-				return (Image)GetPictureFromIPicture(ocx.CellPicture);
+				return GetPictureFromIPicture(ocx.CellPicture);
 			}
 			set
 			{
