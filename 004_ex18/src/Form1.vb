@@ -100,33 +100,30 @@ Partial Public Class Form1
         sGame.bIsGaming = True
         sGame.iOrder = 0
 
-        Dim i As Integer = 0
-        sMablec(i).strName = "종달이"
-        sMablec(i).iPosition = 0
-        sMablec(i).iWillPosition = 0
-        sMablec(i).objcharacter = piccharacter1
-        sMablec(i).objcharacter.Left = PICCHARACTER1_X
-        sMablec(i).objcharacter.Top = PICCHARACTER1_Y
-        sMablec(i).bIsFront = True
+        sMablec(0).strName = "종달이"
+        sMablec(0).iPosition = 0
+        sMablec(0).iWillPosition = 0
+        sMablec(0).objcharacter = piccharacter1
+        sMablec(0).objcharacter.Left = PICCHARACTER1_X
+        sMablec(0).objcharacter.Top = PICCHARACTER1_Y
+        sMablec(0).bIsFront = True
 
 
-        Dim ii As Integer = 1
-        sMablec(ii).strName = "방울이"
-        sMablec(ii).iPosition = 0
-        sMablec(ii).iWillPosition = 0
-        sMablec(ii).objcharacter = piccharacter2
-        sMablec(ii).objcharacter.Left = 651
-        sMablec(ii).objcharacter.Top = 472
-        sMablec(ii).bIsFront = True
+        sMablec(1).strName = "방울이"
+        sMablec(1).iPosition = 0
+        sMablec(1).iWillPosition = 0
+        sMablec(1).objcharacter = piccharacter2
+        sMablec(1).objcharacter.Left = 651
+        sMablec(1).objcharacter.Top = 472
+        sMablec(1).bIsFront = True
 
-        Dim iii As Integer = 2
-        sMablec(iii).strName = "쌍방이"
-        sMablec(iii).iPosition = 0
-        sMablec(iii).iWillPosition = 0
-        sMablec(iii).objcharacter = piccharacter3
-        sMablec(iii).objcharacter.Left = 675
-        sMablec(iii).objcharacter.Top = 472
-        sMablec(iii).bIsFront = True
+        sMablec(2).strName = "쌍방이"
+        sMablec(2).iPosition = 0
+        sMablec(2).iWillPosition = 0
+        sMablec(2).objcharacter = piccharacter3
+        sMablec(2).objcharacter.Left = 675
+        sMablec(2).objcharacter.Top = 472
+        sMablec(2).bIsFront = True
 
         btnstart.Enabled = False
     End Sub
@@ -136,22 +133,19 @@ Partial Public Class Form1
         sGame.bIsGaming = False
         sGame.iOrder = -1
 
-        Dim i As Integer = 0
-        sMablec(i).strName = ""
-        sMablec(i).iPosition = 0
-        sMablec(i).iWillPosition = 0
+        sMablec(0).strName = ""
+        sMablec(0).iPosition = 0
+        sMablec(0).iWillPosition = 0
 
-        sMablec(i).bIsFront = True
-        Dim ii As Integer = 1
-        sMablec(ii).strName = ""
-        sMablec(ii).iPosition = 0
-        sMablec(ii).iWillPosition = 0
-        sMablec(ii).bIsFront = True
-        Dim iii As Integer = 2
-        sMablec(iii).strName = ""
-        sMablec(iii).iPosition = 0
-        sMablec(iii).iWillPosition = 0
-        sMablec(iii).bIsFront = True
+        sMablec(0).bIsFront = True
+        sMablec(1).strName = ""
+        sMablec(1).iPosition = 0
+        sMablec(1).iWillPosition = 0
+        sMablec(1).bIsFront = True
+        sMablec(2).strName = ""
+        sMablec(2).iPosition = 0
+        sMablec(2).iWillPosition = 0
+        sMablec(2).bIsFront = True
 
         qque.Clear()
         btnstart.Enabled = True
@@ -237,8 +231,7 @@ Partial Public Class Form1
     ''' the square being left. Going forward, 0-4 moves up, 5-11 left, 12-16 down and 17-23 right.
     ''' </summary>
     Private Sub Calcharacter(ByVal icharacter As Integer, ByVal imove As Integer)
-        Dim biscon As Boolean = True
-        If sMablec(icharacter).bIsFront = biscon Then
+        If sMablec(icharacter).bIsFront = True Then
             If sMablec(icharacter).iPosition >= 0 And sMablec(icharacter).iPosition < 5 Then
                 sMablec(icharacter).objcharacter.Top -= MOVEC
             ElseIf sMablec(icharacter).iPosition >= 5 And sMablec(icharacter).iPosition < 12 Then
@@ -544,11 +537,10 @@ Public Class CMySckClient
     End Sub
     Public Sub Send(ByVal strsend As String)
         Dim barrBuff() As Byte
-        Dim i As Integer
         '문자열을 바이트배열로 변환
         barrBuff = System.Text.Encoding.ASCII.GetBytes(strsend)
         '소켓을 통해서 메세지 전송
-        i = sckClient.Send(barrBuff, strsend.Length, 0)
+        sckClient.Send(barrBuff, strsend.Length, 0)
     End Sub
     Public Sub Close()
         '소켓종료
