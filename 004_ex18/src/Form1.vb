@@ -114,7 +114,7 @@ Partial Public Class Form1
         sMablec(1).iWillPosition = 0
         sMablec(1).objcharacter = piccharacter2
         sMablec(1).objcharacter.Left = 651
-        sMablec(1).objcharacter.Top = 472
+        sMablec(1).objcharacter.Top = PICCHARACTER1_Y
         sMablec(1).bIsFront = True
 
         sMablec(2).strName = "쌍방이"
@@ -122,7 +122,7 @@ Partial Public Class Form1
         sMablec(2).iWillPosition = 0
         sMablec(2).objcharacter = piccharacter3
         sMablec(2).objcharacter.Left = 675
-        sMablec(2).objcharacter.Top = 472
+        sMablec(2).objcharacter.Top = PICCHARACTER1_Y
         sMablec(2).bIsFront = True
 
         btnstart.Enabled = False
@@ -516,7 +516,7 @@ Public Class CMySckClient
             ' Receive fills the buffer from index 0, and the buffer is cleared after each
             ' conversion. Bytes from a longer earlier message therefore never show up in a shorter
             ' one.
-            Dim iLen As Integer = sckClient.Receive(barrBuff, 1024, 0)
+            Dim iLen As Integer = sckClient.Receive(barrBuff, 1024, SocketFlags.None)
             ' 0 bytes: the connection is closed, and nothing more will come.
             If iLen = 0 Then Exit Do
 
@@ -540,7 +540,7 @@ Public Class CMySckClient
         '문자열을 바이트배열로 변환
         barrBuff = System.Text.Encoding.ASCII.GetBytes(strsend)
         '소켓을 통해서 메세지 전송
-        sckClient.Send(barrBuff, strsend.Length, 0)
+        sckClient.Send(barrBuff, strsend.Length, SocketFlags.None)
     End Sub
     Public Sub Close()
         '소켓종료
