@@ -56,13 +56,11 @@ Partial Public Class Form1
     Sub Exeread_db()
         Dim sqlcmd As SqlCommand
         Dim sqldata As SqlDataReader
-        Dim ua As Integer, ub As Integer
         sqlcmd = sqlcon.CreateCommand()
         sqlcmd.CommandText = "SELECT count(*) FROM person"
         ReDim nvalues(sqlcmd.ExecuteScalar() - 1, 4)
         sqlcmd.CommandText = "SELECT * FROM person"
         sqldata = sqlcmd.ExecuteReader()
-        ua = 0
         iall = 0
         ' The reader is closed even when a row can't be read, so the shared connection stays usable.
         Try
@@ -84,7 +82,6 @@ Partial Public Class Form1
 
     Sub Exeappend_db(ByVal strname As String, ByVal strjuso As String, ByVal iage As Integer, ByVal strphone As String)
         Dim sqlcmd As SqlCommand
-        Dim ua As Integer, ieff As Integer
         ' The new uid is one more than the loaded row count, so with 7 rows loaded the new record
         ' gets uid 8.
         iall += 1
@@ -95,7 +92,7 @@ Partial Public Class Form1
         sqlcmd.Parameters.AddWithValue("@address", Trim(strjuso))
         sqlcmd.Parameters.AddWithValue("@age", iage)
         sqlcmd.Parameters.AddWithValue("@phone", Trim(strphone))
-        ieff = sqlcmd.ExecuteNonQuery()
+        sqlcmd.ExecuteNonQuery()
     End Sub
 
 
