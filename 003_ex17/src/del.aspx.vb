@@ -61,7 +61,6 @@ Public Class WebForm2
         Dim objConn As SqlClient.SqlConnection = New SqlClient.SqlConnection()
         Dim objCmd As SqlClient.SqlCommand
         Dim strSQL As String
-        Dim msg As String
 
         objConn = New SqlClient.SqlConnection("Data Source=localhost;Integrated Security=SSPI;Initial Catalog=netboard")
         objConn.Open()
