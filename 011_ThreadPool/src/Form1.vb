@@ -15,13 +15,13 @@ Public Class Form1
 	End Sub
 
 	Private Sub btnStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStart.Click
-		Dim Thread1 As New WaitCallback(AddressOf msg)
+		Dim callback As New WaitCallback(AddressOf msg)
 
 		' Pool threads may run these jobs in any order, so the three boxes can appear in any
 		' sequence.
-		System.Threading.ThreadPool.QueueUserWorkItem(Thread1, "첫번째 스레드")
-		System.Threading.ThreadPool.QueueUserWorkItem(Thread1, "두번째 스레드")
-		System.Threading.ThreadPool.QueueUserWorkItem(Thread1, "세번째 스레드")
+		System.Threading.ThreadPool.QueueUserWorkItem(callback, "첫번째 스레드")
+		System.Threading.ThreadPool.QueueUserWorkItem(callback, "두번째 스레드")
+		System.Threading.ThreadPool.QueueUserWorkItem(callback, "세번째 스레드")
 	End Sub
 
 	Private Sub msg(ByVal state As Object)
